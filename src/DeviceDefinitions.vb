@@ -392,8 +392,8 @@ Public Module DeviceDefinitions
             myPath = Application.StartupPath
 
             Try
-                MeterPhoto.Image = Image.FromFile(myPath & "\meter.jpg")
-                RedStar.Image = Image.FromFile(myPath & "\redstar.jpg")
+                MeterPhoto.Image = Image.FromFile(IO.Path.Combine(myPath, "meter.jpg"))
+                RedStar.Image = Image.FromFile(IO.Path.Combine(myPath, "redstar.jpg"))
             Catch ex As Exception
                 MessageBox.Show("Meter image file can not be found.Application will exit.",
                                 "File Location Error",

@@ -279,6 +279,18 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     Alias "FT_Read" (ByVal lngHandle As Integer, ByVal lpvBuffer As _
     String, ByVal lngBufferSize As Integer, ByRef lngBytesReturned As Integer) As Integer
 
+    ''' <summary>
+    ''' Binary frames go as bytes: a String is marshalled as text, which loses 0x00 and changes
+    ''' bytes of 0x80 and above.
+    ''' </summary>
+    Declare Function FT_Write Lib "C:\windows\System32\FTD2XX.DLL" _
+    Alias "FT_Write" (ByVal lngHandle As Integer, ByVal lpvBuffer() As Byte, _
+    ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer
+
+    Declare Function FT_Read Lib "C:\windows\System32\FTD2XX.DLL" _
+    Alias "FT_Read" (ByVal lngHandle As Integer, ByVal lpvBuffer() As Byte, _
+    ByVal lngBufferSize As Integer, ByRef lngBytesReturned As Integer) As Integer
+
     'FT_GetCommPortNumber
     Declare Function FT_GetCommPortNumber Lib "C:\windows\System32\FTD2XX.DLL" (ByVal lgnHandle As Integer, ByRef lngPort As Integer) As Integer
 
@@ -762,7 +774,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     End Sub
 
     ''' <summary>
-    '''   Writes the command bytes as a string and then waits for a reply of the given length.
+    '''   Writes the command bytes and then waits for a reply of the given length.
     ''' </summary>
     ''' <param name="command">command is the bytes to send.</param>
     ''' <param name="replyLength">replyLength is the length of the reply string.  If unknown use something like 40.</param>
@@ -794,10 +806,9 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
         End If
 
         Try
-            ' Make into a string.
+            ' Make into a string, for the error report below.
             For i = 0 To command.Length - 1
-                ' Each byte becomes one character, so the string length equals the byte count. The
-                ' BytesWritten check below relies on this.
+                ' Each byte becomes one character, so the string length equals the byte count.
                 singleChar = Chr(command(i))
                 strCommand &= singleChar
             Next
@@ -805,9 +816,9 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
             ' The receive queue is cleared so only bytes that arrive after this command are
             ' counted toward replyLength.
             FT_Purge(FT_Handle, FT_PURGE_RX)
-            FT_Status = FT_Write(FT_Handle, strCommand, strCommand.Length, BytesWritten)
+            FT_Status = FT_Write(FT_Handle, command, command.Length, BytesWritten)
 
-            If FT_Status = FT_OK And strCommand.Length = BytesWritten Then
+            If FT_Status = FT_OK And command.Length = BytesWritten Then
                 StartReadTime = Now
                 Dim endReadTime As DateTime = StartReadTime.AddMilliseconds(ReadTimeout)
 
@@ -818,16 +829,14 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
                     ' that stays shorter or grows longer is never read, and the loop runs until
                     ' ReadTimeout.
                     If (NumberOfBytesRead = replyLength) Then
-                        buffer = Space(NumberOfBytesRead)
-                        FT_Status = FT_Read(FT_Handle, buffer, NumberOfBytesRead, NumberOfBytesReturned)
+                        Dim replyBytes(NumberOfBytesRead - 1) As Byte
+                        FT_Status = FT_Read(FT_Handle, replyBytes, NumberOfBytesRead, NumberOfBytesReturned)
 
                         ' The reply is copied only if the whole expected length came back.
                         ' Otherwise the zeroed array is returned.
                         If FT_Status = FT_OK And NumberOfBytesRead = NumberOfBytesReturned Then
                             For i = 0 To NumberOfBytesRead - 1
-                                ' Asc reverses the Chr conversion used for the command, turning
-                                ' each character back into one byte.
-                                loadbuffer(i) = Asc(buffer(i))
+                                loadbuffer(i) = replyBytes(i)
                             Next
                         End If
                         Exit Do

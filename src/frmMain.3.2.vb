@@ -213,6 +213,9 @@ Partial Public Class frmMain
                                 GeneralCode.DelayMS(20)
 
                                 If FTDI.FT_Open(x, ftHandle) = 0 Then
+                                    ' The controller talks through the newly opened handle.
+                                    ControllerArray(x).MyHandle = ftHandle
+                                    ControllerArray(x).USB.FT_Handle = ftHandle
                                     If ControllerArray(x).USB.Open_RS232_with_PIC().Contains(ControllerArray(x).SerialNumber) Then
 
                                         For Y = 0 To ControllerArray(x).NumberOfMeters - 1

@@ -65,9 +65,10 @@ Partial Friend Class frmparameters
     ''' </summary>
     Sub RecallPrivateParameters()
 
+        Dim paraFile As System.IO.StreamReader = Nothing
         Try
 
-            Dim paraFile As New System.IO.StreamReader(frmMain.DataPath & "\myparameters.txt")
+            paraFile = New System.IO.StreamReader(frmMain.DataPath & "\myparameters.txt")
             ' Stripping carriage returns lets files with CRLF or LF endings both split on LF, for
             ' example "10" CR LF "20" becomes "10" LF "20" and then the two entries "10" and "20".
             Dim DataLoad = paraFile.ReadToEnd.Replace(ControlChars.Cr, "")
@@ -95,6 +96,9 @@ Partial Friend Class frmparameters
             paraFile.Close()
             paraFile.Dispose()
         Catch ex As Exception
+        Finally
+            ' This disposes the reader when an exception skipped the Close above.
+            If paraFile IsNot Nothing Then paraFile.Dispose()
         End Try
 
     End Sub

@@ -1,0 +1,8 @@
+Namespace TordaNo
+Partial Friend Class frmparameters
+
+    Sub ReadCalData()
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,95 @@
+Imports System.IO
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs GARLENOR-Net once for the whole test run, as its start does: the default instance of
+''' frmMain on a UI thread of its own, in a home folder of its own, with the boards of the device
+''' stand-in in a file that the tests edit. Each test plugs in boards of its own serial numbers.
+''' </summary>
+Public Module TheProgram
+    Public ReadOnly Home As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "home")
+    Public ReadOnly BoardsFile As String = Path.Combine(Home, "boards.txt")
+    Private MainForm As frmMain
+    Private ReadOnly StartLock As New Object
+
+    ''' <summary>The running program's main window, started on first use.</summary>
+    Public ReadOnly Property Main As frmMain
+        Get
+            SyncLock StartLock
+                If MainForm Is Nothing Then Start()
+            End SyncLock
+            Return MainForm
+        End Get
+    End Property
+
+    Private Sub Start()
+        ' The run settings that the test project writes set HOME and FTD2XX_BOARDS for the run.
+        Assert.Equal(Home, Environment.GetEnvironmentVariable("HOME"))
+        Assert.Equal(BoardsFile, Environment.GetEnvironmentVariable("FTD2XX_BOARDS"))
+        If Directory.Exists(Home) Then Directory.Delete(Home, True)
+        Directory.CreateDirectory(Home)
+        File.WriteAllText(BoardsFile, "")
+        ' The program looks for its meter pictures beside the running executable, the test host.
+        For Each Picture In {"meter.jpg", "redstar.jpg"}
+            If Not File.Exists(Path.Combine(Application.StartupPath, Picture)) Then
+                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Picture), Path.Combine(Application.StartupPath, Picture))
+            End If
+        Next
+        Dim Shown As New ManualResetEvent(False)
+        Dim UiThread As New Thread(Sub()
+                                       MainForm = Global.My.MyProject.Forms.frmMain
+                                       AddHandler MainForm.Shown, Sub() Shown.Set()
+                                       Application.Run(MainForm)
+                                   End Sub)
+        UiThread.SetApartmentState(ApartmentState.STA)
+        UiThread.IsBackground = True
+        UiThread.Start()
+        Shown.WaitOne()
+    End Sub
+
+    Public Sub OnUi(ByVal action As Action)
+        Main.Invoke(action)
+    End Sub
+
+    Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Main.Invoke(f), T)
+    End Function
+
+    ''' <summary>Waits until condition, checked on the UI thread, holds; False after seconds.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
+        Dim Deadline As Date = Now.AddSeconds(seconds)
+        Do
+            If OnUi(condition) Then Return True
+            Thread.Sleep(100)
+        Loop While Now < Deadline
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Plugs in a board, its identify reply (then optionally the input states) as a line of the
+    ''' stand-in's file, and returns its controller once the program has found it.
+    ''' </summary>
+    Public Function PlugIn(ByVal line As String) As DeviceDefinitions.Controller
+        Dim Serial As String = line.Substring(0, line.IndexOf(":")).TrimStart("0"c)
+        Dim Found As DeviceDefinitions.Controller = Nothing
+        Main.ToString()
+        SyncLock StartLock
+            File.AppendAllText(BoardsFile, line & vbLf)
+        End SyncLock
+        Assert.True(WaitFor(Function()
+                                Found = Main.ControllerArray.FirstOrDefault(Function(c) c IsNot Nothing AndAlso c.SerialNumber = Serial)
+                                Return Found IsNot Nothing AndAlso Found.IsPICDetected
+                            End Function), "board " & Serial & " was not found")
+        Return Found
+    End Function
+
+    ''' <summary>Rewrites the board file with each line passed through edit; Nothing drops it.</summary>
+    Public Sub EditBoards(ByVal edit As Func(Of String, String))
+        SyncLock StartLock
+            File.WriteAllLines(BoardsFile, File.ReadAllLines(BoardsFile).Select(edit).Where(Function(l) l IsNot Nothing).ToArray())
+        End SyncLock
+    End Sub
+
+End Module
