@@ -424,7 +424,7 @@ Partial Public Class frmMain
     ''' Off the graphing tab, the argument is the index of the first empty slot, which is the
     ''' controller count, or 8 when all slots are full.
     ''' </summary>
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedTab.Name = "tabGraphing" Then
             LoadChart1Controls()
         Else
@@ -502,7 +502,7 @@ Partial Public Class frmMain
         Return z
     End Function
 
-    Private Sub cmsEditParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmsEditParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsEditParameters.Click
 
         ' OpenForms includes this form, so a count above 1 means another window is still open.
         If My.Application.OpenForms.Count > 1 Then
@@ -531,7 +531,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmsEnterSetpoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmsEnterSetpoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsEnterSetpoint.Click
 
         Dim myPoint As Point
         Dim ItemClicked As ToolStripMenuItem
@@ -557,7 +557,7 @@ Partial Public Class frmMain
     ''' meter counts as logged if it appears among the first NextMeterElement entries of
     ''' LogInfo.MeterData.
     ''' </summary>
-    Private Sub cmsMeters_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmsMeters_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsMeters.Opening
 
         Dim myPoint As Point
         myPoint.X = cmsMeters.Left
@@ -656,11 +656,11 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
 
-    Private Sub mnuTordaNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTordaNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTordaNo.Click
 
         Dim newAbout As New frmAbout()
         newAbout.Show()

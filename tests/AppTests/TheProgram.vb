@@ -33,9 +33,13 @@ Public Module TheProgram
         File.WriteAllText(BoardsFile, "")
         ' The program looks for its meter pictures beside the running executable, the test host.
         For Each Picture In {"meter.jpg", "redstar.jpg"}
-            If Not File.Exists(Path.Combine(Application.StartupPath, Picture)) Then
-                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Picture), Path.Combine(Application.StartupPath, Picture))
-            End If
+            Try
+                If Not File.Exists(Path.Combine(Application.StartupPath, Picture)) Then
+                    File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Picture), Path.Combine(Application.StartupPath, Picture))
+                End If
+            Catch ex As IOException
+                ' Another test run copied it at the same moment.
+            End Try
         Next
         Dim Shown As New ManualResetEvent(False)
         Dim UiThread As New Thread(Sub()
@@ -56,6 +60,53 @@ Public Module TheProgram
     Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
         Return CType(Main.Invoke(f), T)
     End Function
+
+    ''' <summary>Runs action on the UI thread without waiting for it, for one that opens a dialog.</summary>
+    Public Sub OnUiLater(ByVal action As Action)
+        Main.BeginInvoke(action)
+    End Sub
+
+    ''' <summary>The modal window (a message box, an input box, a dialog) once one is open.</summary>
+    Public Function WaitForDialog(Optional ByVal seconds As Double = 20) As Form
+        Dim Dialog As Form = Nothing
+        Assert.True(WaitFor(Function()
+                                Dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                Return Dialog IsNot Nothing
+                            End Function, seconds), "no dialog opened")
+        Return Dialog
+    End Function
+
+    ''' <summary>Closes the next message box with result; returns its caption and its text.</summary>
+    Public Function AnswerMessage(ByVal result As DialogResult) As String
+        Dim Box As Form = WaitForDialog()
+        Return OnUi(Function()
+                        Dim Message = Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                        Dim Said As String = Box.Text & ": " & If(Message Is Nothing, "", CStr(Message.GetValue(Box)))
+                        Box.DialogResult = result
+                        Return Said
+                    End Function)
+    End Function
+
+    ''' <summary>Types text into the next input box and presses OK.</summary>
+    Public Sub AnswerInput(ByVal text As String)
+        Dim Box As Form = WaitForDialog()
+        OnUi(Sub()
+                 Box.Controls.OfType(Of TextBox).First().Text = text
+                 Box.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Right-clicks meter's reading and clicks item of the meters' context menu (or of one of its
+    ''' submenus). The click runs after this returns, so it may open a dialog.
+    ''' </summary>
+    Public Sub ClickMeterMenu(ByVal meter As DeviceDefinitions.DigitalMeter, ByVal item As ToolStripMenuItem)
+        OnUi(Sub() Main.cmsMeters.Show(meter.txbTemperature, New Drawing.Point(10, 10)))
+        OnUiLater(Sub()
+                      Main.cmsMeters.Close()
+                      item.PerformClick()
+                  End Sub)
+    End Sub
 
     ''' <summary>Waits until condition, checked on the UI thread, holds; False after seconds.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
