@@ -4,6 +4,7 @@
 ' given and paints each series as a line in its colour, nothing more.
 Imports System.ComponentModel
 Imports System.Drawing
+Imports System.Linq
 Imports System.Windows.Forms
 
 Namespace Dundas.Charting.WinControl
@@ -24,6 +25,10 @@ Namespace Dundas.Charting.WinControl
 
     Public Enum ChartColorPalette
         None
+    End Enum
+
+    Public Enum SeriesChartType
+        Line
     End Enum
 
     ''' <summary>An element that a collection can find by its name.</summary>
@@ -66,6 +71,9 @@ Namespace Dundas.Charting.WinControl
         Public Property MinorGrid As New Grid
         Public Property MinorTickMark As New TickMark
         Public Property Margin As Boolean = True
+        ''' <summary>The axis limits; Double.NaN (the default) scales the axis to the points.</summary>
+        Public Property Minimum As Double = Double.NaN
+        Public Property Maximum As Double = Double.NaN
     End Class
 
     Public Class ChartArea3DStyle
@@ -97,6 +105,37 @@ Namespace Dundas.Charting.WinControl
         Inherits NamedElement
     End Class
 
+    Public Class DataPoint
+        Public Property XValue As Double
+        Public Property YValues As Double()
+    End Class
+
+    Public Class DataPointCollection
+        Inherits ObjectModel.Collection(Of DataPoint)
+
+        Public Function AddXY(ByVal xValue As Double, ByVal yValue As Double) As Integer
+            Add(New DataPoint With {.XValue = xValue, .YValues = {yValue}})
+            Return Count - 1
+        End Function
+    End Class
+
+    Public Class Series
+        Inherits NamedElement
+        Public Property ChartType As SeriesChartType
+        Public Property Color As Color
+        Public ReadOnly Property Points As New DataPointCollection
+    End Class
+
+    Public Class SeriesCollection
+        Inherits NamedCollection(Of Series)
+
+        Public Overloads Function Add(ByVal name As String) As Series
+            Dim NewSeries As New Series With {.Name = name}
+            Add(NewSeries)
+            Return NewSeries
+        End Function
+    End Class
+
     Public Class BorderSkin
         Public Property FrameBackColor As Color
         Public Property FrameBackGradientEndColor As Color
@@ -118,6 +157,7 @@ Namespace Dundas.Charting.WinControl
         Public ReadOnly Property ChartAreas As New NamedCollection(Of ChartArea)
         Public ReadOnly Property Legends As New NamedCollection(Of Legend)
         Public ReadOnly Property Titles As New NamedCollection(Of Title)
+        Public ReadOnly Property Series As New SeriesCollection
 
         Public Sub New()
             DoubleBuffered = True
@@ -129,6 +169,56 @@ Namespace Dundas.Charting.WinControl
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             Invalidate()
         End Sub
+
+        ''' <summary>
+        ''' Paints the first chart area's plot (its Position a percentage of the chart, its
+        ''' InnerPlotPosition a percentage of that) and each series in it as a line in its colour.
+        ''' </summary>
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If ChartAreas.Count = 0 Then Return
+            Dim Area As ChartArea = ChartAreas(0)
+            Dim Plot As RectangleF = Within(Within(New RectangleF(0, 0, Width, Height), Area.Position), Area.InnerPlotPosition)
+            Using Back As New SolidBrush(Area.BackColor), Border As New Pen(Area.BorderColor)
+                e.Graphics.FillRectangle(Back, Plot)
+                e.Graphics.DrawRectangle(Border, Plot.X, Plot.Y, Plot.Width, Plot.Height)
+            End Using
+
+            Dim AllPoints As DataPoint() = Series.SelectMany(Function(s) s.Points).ToArray()
+            If AllPoints.Length = 0 Then Return
+            Dim XMin As Double = Limit(Area.AxisX.Minimum, AllPoints.Min(Function(p) p.XValue))
+            Dim XMax As Double = Limit(Area.AxisX.Maximum, AllPoints.Max(Function(p) p.XValue))
+            Dim YMin As Double = Limit(Area.AxisY.Minimum, AllPoints.Min(Function(p) p.YValues(0)))
+            Dim YMax As Double = Limit(Area.AxisY.Maximum, AllPoints.Max(Function(p) p.YValues(0)))
+            If XMax <= XMin Then XMax = XMin + 1
+            If YMax <= YMin Then
+                ' A flat line is drawn across the middle.
+                YMin -= 1
+                YMax = YMin + 2
+            End If
+
+            e.Graphics.SetClip(Plot)
+            For Each Line As Series In Series
+                If Line.Points.Count > 1 Then
+                    Using LinePen As New Pen(Line.Color, 2)
+                        e.Graphics.DrawLines(LinePen, Line.Points.Select(Function(p) New PointF(
+                            Plot.X + CSng((p.XValue - XMin) / (XMax - XMin) * Plot.Width),
+                            Plot.Bottom - CSng((p.YValues(0) - YMin) / (YMax - YMin) * Plot.Height))).ToArray())
+                    End Using
+                End If
+            Next
+        End Sub
+
+        ''' <summary>The part of outer that position gives in percent.</summary>
+        Private Shared Function Within(ByVal outer As RectangleF, ByVal position As ElementPosition) As RectangleF
+            Return New RectangleF(outer.X + position.X * outer.Width / 100, outer.Y + position.Y * outer.Height / 100,
+                                  position.Width * outer.Width / 100, position.Height * outer.Height / 100)
+        End Function
+
+        ''' <summary>The axis limit, or the points' own when it is Double.NaN.</summary>
+        Private Shared Function Limit(ByVal axisLimit As Double, ByVal pointsLimit As Double) As Double
+            Return If(Double.IsNaN(axisLimit), pointsLimit, axisLimit)
+        End Function
 
     End Class
 
