@@ -461,6 +461,9 @@ Public Module DeviceDefinitions
             txbTemperature.BackColor = Color.Black
             txbTemperature.Size = New System.Drawing.Size(136, 46)
             txbTemperature.ReadOnly = True
+            ' Mono gives a TextBox a menu of its own (Undo, Cut, Copy...) and shows it in place of the
+            ' ContextMenuStrip, so it is dropped for the meters' menu to open on a right click.
+            txbTemperature.ContextMenu = Nothing
             ParametersInEdit = False
             SetpointInEdit = False
             'Init Alarms
@@ -690,9 +693,10 @@ Public Module DeviceDefinitions
                     txbTemperature.ForeColor = Color.Red
                     If HighTempAlarm.IsTriggered = False Then
                         HighTempAlarm.IsTriggered = True
+                        HighTempAlarm.SetPointWhenAlarmOccured = GetSetpoint()
                         SetSetpoint(Data.MinimumSetpoint)
                         ' A latching high alarm sets LockForever, so it never re-arms and the
-                        ' setpoint is never restored.
+                        ' setpoint is restored only by Reset Alarm.
                         If HighTempAlarm.Action = AlarmActions.Latching Then
                             HighTempAlarm.LockForever = True
                         End If
@@ -718,6 +722,7 @@ Public Module DeviceDefinitions
                         'Alert
                         If LowTempAlarm.IsSupresses = False Then
                             txbTemperature.ForeColor = Color.Red
+                            LowTempAlarm.SetPointWhenAlarmOccured = GetSetpoint()
                             SetSetpoint(Data.MinimumSetpoint)
                             ' A low alarm trip always locks, whatever Action holds.
                             LowTempAlarm.LockForever = True
@@ -2651,9 +2656,8 @@ Public Module DeviceDefinitions
 
         ''' <summary>
         ''' Each settings entry is a serial number followed by one comma-separated name per meter.
-        ''' Entry 0 is never read, and an empty name becomes Position n. An entry with fewer names
-        ''' than meters throws at the first missing name, and the meters after it keep their current
-        ''' names.
+        ''' An empty name becomes Position n. An entry with fewer names than meters throws at the
+        ''' first missing name, and the meters after it keep their current names.
         ''' </summary>
         Public Sub RecallMeterNames()
             Dim mc As Specialized.StringCollection
@@ -2666,7 +2670,7 @@ Public Module DeviceDefinitions
                 mc = My.Settings.MeterNames
                 If mc Is Nothing Then Exit Sub
 
-                For i = 1 To mc.Count - 1
+                For i = 0 To mc.Count - 1
                     If mc(i).Contains(SerialNumber) Then
                         items = mc(i).Split(CChar(","))
                         For j = 0 To NumberOfMeters - 1
@@ -2718,7 +2722,7 @@ Public Module DeviceDefinitions
                 FoundSN = False
 
                 If Not mc Is Nothing Then
-                    For i = 1 To mc.Count - 1
+                    For i = 0 To mc.Count - 1
                         If mc(i).Contains(SerialNumber) Then
                             FoundSN = True
                             If Not String.Compare(s, mc(i)) = 0 Then
@@ -2729,9 +2733,12 @@ Public Module DeviceDefinitions
                         End If
                     Next
 
-                    ' My.Settings.Save is called only on this branch, when a new entry is added.
+                    ' My.Settings.Save is called only on this branch, when a new entry is added; a
+                    ' changed entry is saved as the program ends (SaveMySettingsOnExit).
                     If FoundSN = False Then
                         My.Settings.MeterNames.Add(s)
+                        ' Mono saves a list still holding its default value only once it is set.
+                        My.Settings.MeterNames = mc
                         My.Settings.Save()
                     End If
 
@@ -3233,6 +3240,8 @@ RemoveZ:
             EditParameters
             LoadParameters
             ProgramGARLENOR_IO
+            ResetAlarm
+            EnterUpgradeKey
         End Enum
 
         Public Shared ThisMeter As DigitalMeter

@@ -776,6 +776,12 @@ Partial Public Class frmMain
 
                 ElseIf DeviceDefinitions.MeterInfoClass.PendingTask = DeviceDefinitions.MeterInfoClass.MeterTasks.ProgramGARLENOR_IO Then
                     LoadGARLENOR_IO_Program(ThisMeter)
+
+                ElseIf DeviceDefinitions.MeterInfoClass.PendingTask = DeviceDefinitions.MeterInfoClass.MeterTasks.ResetAlarm Then
+                    ResetAlarm(ThisMeter)
+
+                ElseIf DeviceDefinitions.MeterInfoClass.PendingTask = DeviceDefinitions.MeterInfoClass.MeterTasks.EnterUpgradeKey Then
+                    EnterUpgradeKey(ThisMeter.MyController)
                 End If
             End If
 

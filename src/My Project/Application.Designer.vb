@@ -22,5 +22,13 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.My.MyProject.Forms.frmMain
         End Sub
+
+        ''' <summary>
+        ''' SaveMySettingsOnExit: the settings, the meter names among them, are saved as the
+        ''' program ends.
+        ''' </summary>
+        Private Sub MyApplication_Shutdown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shutdown
+            If SaveMySettingsOnExit Then My.Settings.Save()
+        End Sub
     End Class
 End Namespace
