@@ -108,6 +108,14 @@ Public Module TheProgram
                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clicks a link label as the user does (LinkClicked); on the UI thread, through OnUiLater if
+    ''' the click opens a dialog.
+    ''' </summary>
+    Public Sub ClickLink(ByVal link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
     ''' <summary>Waits until condition, checked on the UI thread, holds; False after seconds.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
         Dim Deadline As Date = Now.AddSeconds(seconds)
