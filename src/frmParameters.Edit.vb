@@ -294,7 +294,8 @@ Partial Friend Class frmparameters
     ''' <summary>
     ''' "Load Meter Defaults": fills the boxes with the meter's plainest default values, each within
     ''' its setter's range (the setpoint limits are the sensor's own), ready for Load Parameters to
-    ''' Meter. The setpoint 1 device keeps J-GARLENOR's setting.
+    ''' Meter. The setpoint 1 device, the calibration (span, zero) and the lock level keep their
+    ''' settings, which are changed only after their warnings.
     ''' </summary>
     Private Sub mnuLoadDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLoadDefaults.Click
         Dim Defaults As New Dictionary(Of TextBox, Object) From {
@@ -306,8 +307,7 @@ Partial Friend Class frmparameters
             {dataResolution, Resolution.ZeroPointOne}, {dataUnits, DisplayUnits.C},
             {dataMeterMax, MeterInEdit.Data.SensorMaximum}, {dataMeterMin, MeterInEdit.Data.SensorMinimum},
             {dataBurnOut, BurnoutMode.UpSc}, {dataOutputMode, OutputActionUnits.OUT_1r_2d},
-            {dataLEDMode, OutputLEDAction.LED_1n_2n}, {dataSpan, 0}, {dataZero, 0},
-            {dataLockLevel, LockUnits.None}, {dataAlarmMode, 0}, {dataDisplayAveraging, 4},
+            {dataLEDMode, OutputLEDAction.LED_1n_2n}, {dataAlarmMode, 0}, {dataDisplayAveraging, 4},
             {dataDerivativeSensitivity, 0.5}}
 
         For Each Value In Defaults
