@@ -108,6 +108,15 @@ Public Module TheProgram
                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Left-clicks meter's picture away from its setpoint zones, as a user does to answer a
+    ''' main-menu request.
+    ''' </summary>
+    Public Sub ClickMeterPhoto(ByVal meter As DeviceDefinitions.DigitalMeter)
+        OnUi(Sub() GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                     .Invoke(meter.MeterPhoto, {New MouseEventArgs(MouseButtons.Left, 1, 100, 30, 0)}))
+    End Sub
+
     ''' <summary>Waits until condition, checked on the UI thread, holds; False after seconds.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
         Dim Deadline As Date = Now.AddSeconds(seconds)
