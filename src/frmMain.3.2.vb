@@ -713,6 +713,7 @@ Partial Public Class frmMain
                             ' Step 0 ends its duration after start; a 300 s step ends five minutes
                             ' after Start.
                             ThisMeter.Ramp.RampData(0).RampEndTime = Now.AddSeconds(ThisMeter.Ramp.RampData(0).StepDurationSeconds)
+                            SwitchStepOutput(ThisMeter, 0)
                             ThisMeter.IsRamping = True
                         Else
 
@@ -754,9 +755,10 @@ Partial Public Class frmMain
                     If ThisMeter.Ramp.IsRunning Then
                         ThisMeter.Ramp.IsPaused = False
                         ThisMeter.txbRampLetter.Text = " R"
-                        ' Setting the end time to now lets the next tick's AdjustSetPoint treat
-                        ' the step as finished. Advancing also clears a pause.
+                        ' Setting the end time to now, with no hold left, lets the next tick's
+                        ' AdjustSetPoint treat the step as finished. Advancing also clears a pause.
                         ThisMeter.Ramp.RampData(ThisMeter.Ramp.CurrentStep).RampEndTime = Now
+                        ThisMeter.Ramp.RampData(ThisMeter.Ramp.CurrentStep).HoldDurationSeconds = 0
                     Else
                         MessageBox.Show("This meter is not running an active ramp.", "Ramp Request Denigned", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     End If

@@ -7,7 +7,7 @@ Partial Public Class frmMain
     ''' the way a pause stores them. At RampEndTime the hold starts as a flat part of the same step
     ''' and uses up HoldDurationSeconds (Start restores it). After the hold the next step starts; after
     ''' the last step the ramp ends and the working steps lose StepHasData, so Start asks for a reload.
-    ''' Advance sets RampEndTime to now, so it ends a step's ramp into its hold, or the hold.
+    ''' Advance ends the step, hold included.
     ''' </summary>
     Sub AdjustSetPoint(ByVal meter As DeviceDefinitions.DigitalMeter)
 
@@ -37,19 +37,28 @@ Partial Public Class frmMain
                     meter.SetPowerLimitOne(.PercentPower)
                     meter.SetSetpoint(.StartTemp)
                     .RampEndTime = Now.AddSeconds(.StepDurationSeconds)
-                    If .IO_Output >= 0 Then
-                        If .IO_State = DeviceDefinitions.IOOutputStates.IO_On Then
-                            meter.MyController.TurnOnUserOutput(.IO_Output)
-                        Else
-                            meter.MyController.TurnOffUserOutput(.IO_Output)
-                        End If
-                    End If
                 End With
+                SwitchStepOutput(meter, NextStep)
             End If
         End With
 
         meter.txbRampInfoPanel.Text = "Step " & (meter.Ramp.CurrentStep + 1).ToString & vbCrLf & "SP = " & meter.Data.Setpoint.ToString("0.0")
 
+    End Sub
+
+    ''' <summary>
+    ''' Switches the GARLENOR-IO output that step rampStep names, if any, to its state.
+    ''' </summary>
+    Sub SwitchStepOutput(ByVal meter As DeviceDefinitions.DigitalMeter, ByVal rampStep As Integer)
+        With meter.Ramp.RampData(rampStep)
+            If .IO_Output >= 0 Then
+                If .IO_State = DeviceDefinitions.IOOutputStates.IO_On Then
+                    meter.MyController.TurnOnUserOutput(.IO_Output)
+                Else
+                    meter.MyController.TurnOffUserOutput(.IO_Output)
+                End If
+            End If
+        End With
     End Sub
 
     ''' <summary>
