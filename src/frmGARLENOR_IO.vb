@@ -152,6 +152,10 @@ Public Class frmGARLENOR_IO
                 dgvLogic.Rows(counta).Cells(0).Value = "None"
             End If
         Next
+        ' Under Mono each grid's first cell went into edit at Rows.Add, before its value was set.
+        ' RefreshEdit shows the value there, so leaving that cell does not commit a blank.
+        dgvTemperature.RefreshEdit()
+        dgvLogic.RefreshEdit()
         ' Handlers are attached only after the saved rules are loaded into the grids. If they were
         ' attached earlier, filling a temperature cell would reset that row to "Output 1", "Turn
         ' On" and "Latching", and filling an input cell would reset that row's action to "Change
@@ -295,6 +299,9 @@ Public Class frmGARLENOR_IO
     End Sub
     'When a cell value is changed on the temperature data grid, this code will occur
     Private Sub dgvTemperature_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        ' Detached while it runs, as dgvLogic's handler is: under Mono, EndEdit commits the cell
+        ' again and raises CellValueChanged again, without end.
+        RemoveHandler dgvTemperature.CellValueChanged, AddressOf dgvTemperature_CellValueChanged
         dgvTemperature.EndEdit()
         If e.ColumnIndex = 0 Then 'Column index 0is the first column
             If dgvTemperature.Rows(e.RowIndex).Cells(0).Value.ToString = "Below" Then
@@ -327,6 +334,7 @@ Public Class frmGARLENOR_IO
                 dgvTemperature.Rows(e.RowIndex).Cells(4).Value = "None"
             End If
         End If
+        AddHandler dgvTemperature.CellValueChanged, AddressOf dgvTemperature_CellValueChanged
     End Sub
     Private Sub dgvLogic_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         ' The handler is detached while it runs, because its own writes to cells 1 to 5 would

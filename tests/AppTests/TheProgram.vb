@@ -108,6 +108,12 @@ Public Module TheProgram
                   End Sub)
     End Sub
 
+    ''' <summary>Left-clicks meter's reading, as a user picks the meter for a main-menu request.</summary>
+    Public Sub ClickMeter(ByVal meter As DeviceDefinitions.DigitalMeter)
+        OnUi(Sub() GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                 .Invoke(meter.txbTemperature, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)}))
+    End Sub
+
     ''' <summary>Waits until condition, checked on the UI thread, holds; False after seconds.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
         Dim Deadline As Date = Now.AddSeconds(seconds)
