@@ -51,13 +51,7 @@ Partial Public Class frmMain
     ''' </summary>
     Sub SwitchStepOutput(ByVal meter As DeviceDefinitions.DigitalMeter, ByVal rampStep As Integer)
         With meter.Ramp.RampData(rampStep)
-            If .IO_Output >= 0 Then
-                If .IO_State = DeviceDefinitions.IOOutputStates.IO_On Then
-                    meter.MyController.TurnOnUserOutput(.IO_Output)
-                Else
-                    meter.MyController.TurnOffUserOutput(.IO_Output)
-                End If
-            End If
+            If .IO_Output >= 0 Then SwitchUserOutput(meter.MyController, .IO_Output, .IO_State = DeviceDefinitions.IOOutputStates.IO_On)
         End With
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' The meters' context menu and the main menu: Enter Setpoint with the red star, Name Meter, Reset
@@ -10,10 +9,6 @@ Public Class MenuTests
     Private Shared ReadOnly Meter As DeviceDefinitions.DigitalMeter = Board.MeterArray(0)
 
     ''' <summary>Raises a left-button mouse event (OnMouseUp, OnMouseDown) on control at x, y.</summary>
-    Private Sub RaiseMouse(ByVal control As Control, ByVal method As String, ByVal x As Integer, ByVal y As Integer)
-        OnUi(Sub() GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)}))
-    End Sub
-
     Private Sub BeginSetpointEntry()
         ClickMeterMenu(Meter, Main.cmsEnterSetpoint)
         Assert.True(WaitFor(Function() Meter.EditingSetpoint AndAlso Not Meter.txbTemperature.ReadOnly), "the setpoint box did not open")
@@ -122,7 +117,7 @@ Public Class MenuTests
         Try
             OnUi(Sub() Main.mnuProMode.PerformClick())
             Assert.True(OnUi(Function() Main.lblSystemMessage.Visible))
-            RaiseMouse(Meter.MeterPhoto, "OnMouseDown", 60, 40)
+            ClickMeterPhoto(Meter)
             AnswerInput("KEY-1234-5678")
 
             Assert.Equal("ProMode Upgrade: Controller 80001 did not accept the key and is not in ProMode.", AnswerMessage(DialogResult.OK))

@@ -116,13 +116,18 @@ Public Module TheProgram
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
 
+    ''' <summary>Raises control's mouse event method (OnMouseDown, OnMouseUp) for a left click at x, y.</summary>
+    Public Sub RaiseMouse(ByVal control As Control, ByVal method As String, ByVal x As Integer, ByVal y As Integer)
+        OnUi(Sub() GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                     .Invoke(control, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)}))
+    End Sub
+
     ''' <summary>
     ''' Left-clicks meter's picture away from its setpoint zones, as a user does to answer a
     ''' main-menu request.
     ''' </summary>
     Public Sub ClickMeterPhoto(ByVal meter As DeviceDefinitions.DigitalMeter)
-        OnUi(Sub() GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                     .Invoke(meter.MeterPhoto, {New MouseEventArgs(MouseButtons.Left, 1, 100, 30, 0)}))
+        RaiseMouse(meter.MeterPhoto, "OnMouseDown", 100, 30)
     End Sub
 
     ''' <summary>Waits until condition, checked on the UI thread, holds; False after seconds.</summary>
