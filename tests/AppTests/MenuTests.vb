@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The meters' context menu and the main menu: Enter Setpoint with the red star, Name Meter, Reset
 ''' Alarm and the ProMode upgrade key, on board 80001 with one meter.
