@@ -10,7 +10,8 @@ Public Class DGVSupport
     ''' </summary>
     Public Shared Sub SizeTable(ByVal grid As DataGridView, ByVal extraWidth As Integer, ByVal extraHeight As Integer,
                                 ByVal keepWidth As Boolean, ByVal keepHeight As Boolean, ByVal showScrollBars As Boolean)
-        Dim Width As Integer = grid.Columns.GetColumnsWidth(DataGridViewElementStates.Visible) + 2 + extraWidth
+        ' Mono's Columns.GetColumnsWidth gives 0, so the visible columns' widths are added here.
+        Dim Width As Integer = grid.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Sum(Function(c) c.Width) + 2 + extraWidth
         Dim Height As Integer = grid.Rows.GetRowsHeight(DataGridViewElementStates.Visible) + 2 + extraHeight
         If grid.RowHeadersVisible Then Width += grid.RowHeadersWidth
         If grid.ColumnHeadersVisible Then Height += grid.ColumnHeadersHeight

@@ -27,6 +27,8 @@ Public Structure LogStruct
         Dim TableColumn As Integer
         Dim LogSetpoint As Boolean
         Dim LogPower As Boolean
+        ''' <summary>The temperature of the last line, which smart logging compares with.</summary>
+        Dim LastTemperature As Double
     End Structure
 
     Dim MeterData() As MeterDataStruct
@@ -40,6 +42,10 @@ Public Structure LogStruct
     Dim TimeFormat As TimeLogFormat
     Dim RunInProMode As Boolean
     Dim UserName As String
+    ''' <summary>When the run began: seconds and minutes in the time column count from it.</summary>
+    Dim StartTime As Date
+    ''' <summary>When LogInterval has passed since the last line.</summary>
+    Dim NextLogTime As Date
 End Structure
 
 ''' <summary>

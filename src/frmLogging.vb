@@ -66,6 +66,7 @@ Public Class frmLogging
             ' Setpoint and power start locked. Checking Log Data in CellClick unlocks them.
             Me.dgvLogging.Rows(i).Cells(3).ReadOnly = True   'log setpoint only works on flow rate meters
             Me.dgvLogging.Rows(i).Cells(4).ReadOnly = True
+            Me.dgvLogging.Rows(i).Cells(2).ReadOnly = True  'toggled by dgvLogging_CellClick only, or Mono's cell edit puts back the old value
         Next
 
         'all the tooltips for the buttons on the form

@@ -96,6 +96,15 @@ Public Module TheProgram
              End Sub)
     End Sub
 
+    ''' <summary>Types path into the next file dialog (Mono's own) and presses its Open button.</summary>
+    Public Sub AnswerFileDialog(ByVal path As String)
+        Dim Box As Form = WaitForDialog()
+        OnUi(Sub()
+                 Box.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                 Box.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' Right-clicks meter's reading and clicks item of the meters' context menu (or of one of its
     ''' submenus). The click runs after this returns, so it may open a dialog.
