@@ -1,6 +1,7 @@
 Imports System.IO
 
 Public Class StartTests
+    Private Const Line10001 As String = "00010001:210-K-SF-2-071412-`("
 
     <Fact>
     Public Sub Start_CreatesTheDataFolderAndSearches()
@@ -11,7 +12,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub Discovery_ShowsTheBoardAndItsMeters_WhichRead()
-        Dim Board = PlugIn("00010001:210-K-SF-2-071412-`(")
+        Dim Board = PlugIn(Line10001)
         Assert.Equal(2, Board.NumberOfMeters)
         Assert.False(OnUi(Function() Main.lblSystemMessage.Visible))
         Assert.Contains("210", OnUi(Function() Board.txbLabel.Text))
@@ -26,14 +27,14 @@ Public Class StartTests
 
     <Fact>
     Public Sub ABoardThatGoesAway_IsLost_AndRegainedWhenItComesBack()
-        Dim Board = PlugIn("00010002:150-J-SF-1-071412-`(")
+        Dim Board = PlugIn(Line10001)
         Dim EventLog As String = Path.Combine(Main.DataPath, "EventLog.txt").Replace("\", "/")
-        EditBoards(Function(l) If(l.StartsWith("00010002"), Nothing, l))
-        Assert.True(WaitFor(Function() File.Exists(EventLog) AndAlso File.ReadAllText(EventLog).Contains("Controller 10002 lost USB connection")))
+        EditBoards(Function(l) If(l = Line10001, Nothing, l))
+        Assert.True(WaitFor(Function() File.Exists(EventLog) AndAlso File.ReadAllText(EventLog).Contains("Controller 10001 lost USB connection")))
         Assert.False(OnUi(Function() Main.tabDigitalMeter.Controls.Contains(Board.MeterArray(0).txbTemperature)))
 
-        File.AppendAllText(BoardsFile, "00010002:150-J-SF-1-071412-`(" & vbLf)
-        Assert.True(WaitFor(Function() File.ReadAllText(EventLog).Contains("Controller 10002 regained USB connection")))
+        File.AppendAllText(BoardsFile, Line10001 & vbLf)
+        Assert.True(WaitFor(Function() File.ReadAllText(EventLog).Contains("Controller 10001 regained USB connection")))
         Assert.True(OnUi(Function() Board.IsPICDetected AndAlso Main.tabDigitalMeter.Controls.Contains(Board.MeterArray(0).txbTemperature)))
         Dim Regained As Double = OnUi(Function() Board.MeterArray(0).Data.Temperature)
         Assert.True(WaitFor(Function() Board.MeterArray(0).Data.Temperature <> Regained))

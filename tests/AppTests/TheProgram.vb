@@ -158,7 +158,7 @@ Public Module TheProgram
         Dim Found As DeviceDefinitions.Controller = Nothing
         Main.ToString()
         SyncLock StartLock
-            File.AppendAllText(BoardsFile, line & vbLf)
+            If Not File.ReadAllLines(BoardsFile).Contains(line) Then File.AppendAllText(BoardsFile, line & vbLf)
         End SyncLock
         Assert.True(WaitFor(Function()
                                 Found = Main.ControllerArray.FirstOrDefault(Function(c) c IsNot Nothing AndAlso c.SerialNumber = Serial)
