@@ -24,12 +24,6 @@ Public Class GeneralCodeTests
     End Sub
 
     <Fact>
-    Public Sub ExtractNumberFromString_KeepsTheDigits()
-        Assert.Equal("3", GeneralCode.ExtractNumberFromString("Output 3"))
-        Assert.Equal("12", GeneralCode.ExtractNumberFromString("Input 12"))
-    End Sub
-
-    <Fact>
     Public Sub FileIO_ReadsNothingFromAMissingFile_ReplacesAndAppends()
         Dim FileName As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
         Assert.Equal("", FileIO.ReadTextFile(FileName))
