@@ -136,6 +136,8 @@ Partial Public Class frmMain
         Dim myFT_String As String = ""
         Dim outStr As String = ""
         Dim storedIndex As Integer
+        ' The device-list index where the scan found each controller's serial, by slot.
+        Dim listIndex(7) As Integer
         Dim Loc As Point
 
         Try
@@ -179,6 +181,7 @@ Partial Public Class frmMain
                             If (Not (ControllerArray(x) Is Nothing)) Then
                                 If ControllerArray(x).SerialNumber = myFT_String Then
                                     ControllerArray(x).IsUSBDetected = True
+                                    listIndex(x) = i
                                     NewController = False
                                     Exit For
                                 End If
@@ -212,7 +215,7 @@ Partial Public Class frmMain
                                 FTDI.FT_Close(ControllerArray(x).MyHandle)
                                 GeneralCode.DelayMS(20)
 
-                                If FTDI.FT_Open(x, ftHandle) = 0 Then
+                                If FTDI.FT_Open(listIndex(x), ftHandle) = 0 Then
                                     ' The controller talks through the newly opened handle.
                                     ControllerArray(x).MyHandle = ftHandle
                                     ControllerArray(x).USB.FT_Handle = ftHandle

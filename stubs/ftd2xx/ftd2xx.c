@@ -23,7 +23,7 @@
 #define FT_IO_ERROR 4
 #define MAX_BOARDS 16
 #define MAX_METERS 9
-#define MAX_HANDLES 256
+#define MAX_HANDLES 4096
 #define NREG 1024
 
 typedef struct {
@@ -239,15 +239,12 @@ int FT_GetDeviceInfoDetail(int index, int *flags, int *type, int *id, int *locId
 
 int FT_Open(int index, int *handle)
 {
+    static int next = 1;    /* a handle is never given twice, so a dead one stays dead */
     if (index < 0 || index >= ndevices) return FT_DEVICE_NOT_FOUND;
-    for (int h = 1; h < MAX_HANDLES; h++) {
-        if (!handles[h]) {
-            handles[h] = order[index] + 1;
-            *handle = h;
-            return FT_OK;
-        }
-    }
-    return FT_IO_ERROR;
+    if (next >= MAX_HANDLES) return FT_IO_ERROR;
+    handles[next] = order[index] + 1;
+    *handle = next++;
+    return FT_OK;
 }
 
 int FT_Close(int handle)

@@ -40,4 +40,21 @@ Public Class StartTests
         Assert.True(WaitFor(Function() Board.MeterArray(0).Data.Temperature <> Regained))
     End Sub
 
+    <Fact>
+    Public Sub ABoardInALaterSlot_IsRegained_WhileAnEarlierOneStaysAway()
+        ' The two boards' lines go; the later slot's comes back first in the driver's list.
+        Dim Lines = {Line10001, "00080001:210-K-SF-1-071412-`("}.OrderBy(Function(l) Array.IndexOf(Main.ControllerArray, PlugIn(l))).ToArray()
+        Dim Boards = Lines.Select(AddressOf PlugIn).ToArray()
+        EditBoards(Function(l) If(Lines.Contains(l), Nothing, l))
+        Assert.True(WaitFor(Function() Boards.All(Function(b) b.HasControllerBeenRemoved)))
+
+        File.WriteAllText(BoardsFile, Lines(1) & vbLf & File.ReadAllText(BoardsFile))
+        Assert.True(WaitFor(Function() Boards(1).IsPICDetected AndAlso Main.tabDigitalMeter.Controls.Contains(Boards(1).MeterArray(0).txbTemperature)))
+        Assert.False(OnUi(Function() Boards(0).IsPICDetected))
+        File.AppendAllText(BoardsFile, Lines(0) & vbLf)
+        Assert.True(WaitFor(Function() Boards(0).IsPICDetected))
+        Dim Regained As Double = OnUi(Function() Boards(1).MeterArray(0).Data.Temperature)
+        Assert.True(WaitFor(Function() Boards(1).MeterArray(0).Data.Temperature <> Regained))
+    End Sub
+
 End Class
