@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The meters' context menu and the main menu: Enter Setpoint with the red star, Name Meter, Reset
-''' Alarm and the ProMode upgrade key, on board 80001 with one meter.
+''' Alarm and the ProMode upgrade key, on board 80001 with one meter; About.
 ''' </summary>
 Public Class MenuTests
 
@@ -126,6 +126,18 @@ Public Class MenuTests
             ' The request's "Click the meter..." stays in the label, which the start test reads.
             OnUi(Sub() Main.lblSystemMessage.Text = Message)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub About_OpensWithTheProgramsNameAndVersion()
+        OnUi(Sub() Main.mnuTordaNo.PerformClick())
+        Dim About As Form = Nothing
+        Assert.True(WaitFor(Function()
+                                About = Application.OpenForms.OfType(Of frmAbout).FirstOrDefault()
+                                Return About IsNot Nothing
+                            End Function))
+        Assert.Equal("GARLENOR-Net" & vbCrLf & "Version 1.0.0.0", OnUi(Function() About.Controls.OfType(Of Label).Single().Text))
+        OnUi(Sub() About.Close())
     End Sub
 
 End Class
