@@ -25,13 +25,18 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Turns graphing of the box's meter on or off and ticks the meter's box on the other chart
-    ''' the same way. Ticking a box makes the next timer tick add the first point.
+    ''' the same way. Ticking a box makes the next timer tick add the first point; unticking it
+    ''' takes the meter's line off both charts.
     ''' </summary>
     Private Sub GraphCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Box As CheckBox = CType(sender, CheckBox)
         Dim n As Integer = CInt(Box.Tag)
         GraphInfo.Meters(n).IsGraphing = Box.Checked
         If Box.Checked Then GraphInfo.NextGraphTime = Now
+        For Each MyChart As Dundas.Charting.WinControl.Chart In {Chart1, Chart2}
+            If Not Box.Checked Then MyChart.Series(CStr(n)).Points.Clear()
+            MyChart.Invalidate()
+        Next
         CheckBoxArray(n).Checked = Box.Checked
         For Each Twin As CheckBox In gbxFrontChartMeters.Controls
             If CInt(Twin.Tag) = n Then Twin.Checked = Box.Checked

@@ -15,7 +15,7 @@ Public Class GraphingTests
     End Function
 
     <Fact>
-    Public Sub ATickedMeter_GainsAPointPerInterval_AndAnUntickedOneDoesNot()
+    Public Sub ATickedMeter_GainsAPointPerInterval_AndUntickedLosesItsLine()
         Dim Board = PlugIn("00020001:210-K-SF-2-071412-`(")
         Dim Ticked As CheckBox = BoxOf(Board.MeterArray(0))
         Dim Unticked As CheckBox = BoxOf(Board.MeterArray(1))
@@ -37,13 +37,20 @@ Public Class GraphingTests
             Assert.Equal(Ticked.ForeColor, Line.Color)
             Assert.Equal(0, OnUi(Function() Other.Points.Count))
 
+            ' Unticked, a meter's line leaves both charts, gains no more points, and the other
+            ' ticked meter's line stays.
+            OnUi(Sub() Unticked.Checked = True)
+            Assert.True(WaitFor(Function() Other.Points.Count >= 2))
             OnUi(Sub() Ticked.Checked = False)
-            Dim Count As Integer = OnUi(Function() Line.Points.Count)
             Thread.Sleep(2500)
-            Assert.Equal(Count, OnUi(Function() Line.Points.Count))
+            For Each MyChart In {Main.Chart1, Main.Chart2}
+                Assert.Equal(0, OnUi(Function() MyChart.Series(CStr(Ticked.Tag)).Points.Count))
+                Assert.True(OnUi(Function() MyChart.Series(CStr(Unticked.Tag)).Points.Count) >= 2)
+            Next
         Finally
             OnUi(Sub()
                      Ticked.Checked = False
+                     Unticked.Checked = False
                      Main.txbChart1Update.Text = "10"
                      Main.TabControl1.SelectedTab = Main.tabDigitalMeter
                  End Sub)
