@@ -229,7 +229,6 @@ Partial Class frmGARLENOR_IO
         '
         Me.Column15.HeaderText = "Output"
         Me.Column15.Name = "Column15"
-        Me.Column15.ReadOnly = True
         Me.Column15.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Column15.Width = 76
         '
@@ -238,7 +237,6 @@ Partial Class frmGARLENOR_IO
         Me.Column16.HeaderText = "State"
         Me.Column16.Items.AddRange(New Object() {"Turn On", "Turn Off"})
         Me.Column16.Name = "Column16"
-        Me.Column16.ReadOnly = True
         Me.Column16.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Column16.Width = 80
         '
@@ -247,7 +245,6 @@ Partial Class frmGARLENOR_IO
         Me.Column18.HeaderText = "Output Type"
         Me.Column18.Items.AddRange(New Object() {"Latching", "Non-Latching"})
         Me.Column18.Name = "Column18"
-        Me.Column18.ReadOnly = True
         Me.Column18.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         '
         'Column19

@@ -24,6 +24,12 @@ Public Class frmGARLENOR_IO
             ' The Suppress Until SP checkbox stays locked unless the condition is "Below". The
             ' column 0 handler switches this lock.
             dgvTemperature.Rows(counta).Cells(5).ReadOnly = True
+            ' Output, State and Output Type stay locked until a temperature is entered. They are
+            ' locked here, cell by cell, and not in the designer: Mono keeps a cell of a read-only
+            ' column read-only whatever the cell is set to.
+            dgvTemperature.Rows(counta).Cells(2).ReadOnly = True
+            dgvTemperature.Rows(counta).Cells(3).ReadOnly = True
+            dgvTemperature.Rows(counta).Cells(4).ReadOnly = True
         Next
 
         Analog_Count = 0
@@ -109,8 +115,8 @@ Public Class frmGARLENOR_IO
                 Else
                     dgvTemperature.Rows(counta).Cells(4).Value = "Non-Latching"
                 End If
-                ' The designer makes Output, State and Output Type read-only. A loaded rule
-                ' unlocks them here, and a new row unlocks them when its temperature is entered.
+                ' Output, State and Output Type are locked above. A loaded rule unlocks them
+                ' here, and a new row unlocks them when its temperature is entered.
                 dgvTemperature.Rows(counta).Cells(2).ReadOnly = False
                 dgvTemperature.Rows(counta).Cells(3).ReadOnly = False
                 dgvTemperature.Rows(counta).Cells(4).ReadOnly = False
@@ -156,6 +162,10 @@ Public Class frmGARLENOR_IO
         ' RefreshEdit shows the value there, so leaving that cell does not commit a blank.
         dgvTemperature.RefreshEdit()
         dgvLogic.RefreshEdit()
+        ' Mono later commits the edit that RefreshEdit refreshed as a change, and dgvLogic's
+        ' handler would take the loaded input as a new choice and reset its rule to defaults, so
+        ' that edit ends here, before the handler is attached.
+        dgvLogic.EndEdit()
         ' Handlers are attached only after the saved rules are loaded into the grids. If they were
         ' attached earlier, filling a temperature cell would reset that row to "Output 1", "Turn
         ' On" and "Latching", and filling an input cell would reset that row's action to "Change

@@ -20,17 +20,14 @@ Public Class UserIOTests
     End Sub
 
     ''' <summary>
-    ''' Opens the program form from meter's context menu. Each grid's first cell is left in edit
-    ''' from the form's load; the edit is ended, so the values a test puts in the cells are not
-    ''' replaced by the editing box's when the form closes.
+    ''' Opens the program form from meter's context menu. The temperature grid's first cell is
+    ''' left in edit from the form's load; the edit is ended, so the values a test puts in the
+    ''' cells are not replaced by the editing box's when the form closes.
     ''' </summary>
     Private Shared Function OpenProgramForm(ByVal meter As DigitalMeter) As frmGARLENOR_IO
         ClickMeterMenu(meter, Main.cmuKEMIOfrm)
         Dim Form = WaitForProgramForm()
-        OnUi(Sub()
-                 Form.dgvTemperature.CurrentCell = Nothing
-                 Form.dgvLogic.CurrentCell = Nothing
-             End Sub)
+        OnUi(Sub() Form.dgvTemperature.CurrentCell = Nothing)
         Return Form
     End Function
 
@@ -57,6 +54,14 @@ Public Class UserIOTests
     Private Shared Sub CoolBelow27(ByVal meter As DigitalMeter)
         OnUi(Sub() meter.SetSetpoint(20))
         Assert.True(WaitFor(Function() meter.Data.Temperature < 27))
+    End Sub
+
+    ''' <summary>Picks item in row 0's combo cell at column as the user does, in its editing box.</summary>
+    Private Shared Sub Pick(ByVal grid As DataGridView, ByVal column As Integer, ByVal item As String)
+        grid.CurrentCell = grid.Rows(0).Cells(column)
+        Assert.True(grid.IsCurrentCellInEditMode, "the cell is locked")
+        DirectCast(grid.EditingControl, ComboBox).SelectedItem = item
+        grid.EndEdit()
     End Sub
 
     Private Shared Function Items(ByVal grid As DataGridView, ByVal column As Integer) As String()
@@ -115,22 +120,46 @@ Public Class UserIOTests
     End Sub
 
     <Fact>
-    Public Sub ATemperatureEventSavedInTheForm_TurnsItsOutputOnOnceTheMeterPassesIt()
+    Public Sub ATemperatureEvent_CanTurnOutput2OffOnceTheMeterPassesIt()
         Dim Board = BoardWithModule(), Meter = Board.MeterArray(0)
         Try
             CoolBelow27(Meter)
-            OnUi(Sub() Board.TurnOffUserOutput(0))
+            OnUi(Sub() Board.TurnOnUserOutput(1))
             Dim Form = OpenProgramForm(Meter)
             OnUi(Sub()
                      Form.dgvTemperature.Rows(0).Cells(0).Value = "Above"
-                     ' The form fills in Output 1, Turn On, Latching.
                      Form.dgvTemperature.Rows(0).Cells(1).Value = "27"
+                     Pick(Form.dgvTemperature, 2, "Output 2")
+                     Pick(Form.dgvTemperature, 3, "Turn Off")
+                     Pick(Form.dgvTemperature, 4, "Non-Latching")
                      Form.btnUpload.PerformClick()
                  End Sub)
             OnUi(Sub() Meter.SetSetpoint(40))
-            Assert.True(WaitFor(Function() Board.UserIO.OutputStates(0) = IOOutputStates.IO_On))
-            Assert.True(OnUi(Function() Meter.Data.Temperature > 27))
+            Assert.True(WaitFor(Function() Board.UserIO.OutputStates(1) = IOOutputStates.IO_Off))
         Finally
+            CleanUp(Meter)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReopeningTheFormAndUploading_KeepsTheInputEvent()
+        Dim Board = BoardWithModule(), Meter = Board.MeterArray(0)
+        Try
+            OnUi(Sub() Board.TurnOffUserOutput(1))
+            Dim Form = OpenProgramForm(Meter)
+            OnUi(Sub()
+                     Form.dgvLogic.Rows(0).Cells(0).Value = "Input 1"
+                     Form.dgvLogic.Rows(0).Cells(1).Value = "Goes High"
+                     Form.dgvLogic.Rows(0).Cells(2).Value = "Turn Outlet 2"
+                     Form.btnUpload.PerformClick()
+                 End Sub)
+            ClickMeterMenu(Meter, Main.cmuKEMIOfrm)
+            Form = WaitForProgramForm()
+            OnUi(Sub() Form.btnUpload.PerformClick())
+            SetInput1(True)
+            Assert.True(WaitFor(Function() Board.UserIO.OutputStates(1) = IOOutputStates.IO_On))
+        Finally
+            SetInput1(False)
             CleanUp(Meter)
         End Try
     End Sub
