@@ -1120,6 +1120,18 @@ Public Module DeviceDefinitions
             Return (temp / 10.0)
         End Function
 
+        ''' <summary>
+        ''' Clamped to the current setpoint limits, as SetSetpoint, then sent in tenths.
+        ''' </summary>
+        Public Sub SetSetpoint2(ByVal value As Double)
+            value = EnforceLimits(value, Data.MinimumSetpoint, Data.MaximumSetpoint)
+            If WriteRegister(&H81, CInt(value * 10.0)) = True Then
+                CommError = False
+            Else
+                CommError = True
+            End If
+        End Sub
+
         Public Function GetBand2() As Double
             Dim temp As Double
             temp = GetRegister(&H87)

@@ -12,6 +12,18 @@ Partial Friend Class frmparameters
         Me.Controls.Add(Lb)
         Lb.Hide()
 
+        ' Mono clips a link label's text, and its click, to where the text would be if it were
+        ' moved by its alignment twice: as wide as their text, the right-aligned links keep their
+        ' right edge and show all of it.
+        For Each Link In {LinkLabel1, lblSP1Device, llbSP, llbSpan, llbZeroOffset}
+            Link.SetBounds(Link.Right - Link.PreferredWidth, 0, Link.PreferredWidth, 0, BoundsSpecified.X Or BoundsSpecified.Width)
+        Next
+        ' Mono draws a button's caption only where the whole line fits 4 pixels inside the button's
+        ' padding, more than these 20-pixel buttons leave: less padding gives it the room.
+        For Each Small In {btnSaveSet1, btnSaveSet2, btnSaveSet3, btnUploadSet1, btnUploadSet2, btnUploadSet3, btnLockLevel, btnUnlockSpan, btnUnlockZero}
+            Small.Padding = New Padding(0, -2, 0, -2)
+        Next
+
         ProgressBar.BackColor = Color.White
         ProgressBar.ForeColor = Color.Blue
 

@@ -138,6 +138,7 @@ Partial Friend Class frmparameters
             If Changed(DataCycleTime) Then .SetCycleTime(CDbl(DataCycleTime.Text))
             If Changed(dataOffset) Then .SetOffset(CDbl(dataOffset.Text))
             If Changed(dataSetpointLock) Then .SetSetpointLock(CInt(dataSetpointLock.Text))
+            If Changed(dataSetPoint2) Then .SetSetpoint2(CDbl(dataSetPoint2.Text))
             If Changed(dataBand2) Then .SetBand2(CDbl(dataBand2.Text))
             If Changed(dataCycleTime2) Then .SetCytleTime2(CDbl(dataCycleTime2.Text))
             If Changed(dataAutoTune) Then .SetTune([Enum].Parse(GetType(TuneSetting), dataAutoTune.Text))

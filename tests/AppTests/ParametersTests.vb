@@ -65,10 +65,11 @@ Public Class ParametersTests
     End Sub
 
     <Fact>
-    Public Sub LoadParametersToMeter_WritesTheBandAndTheAlarm_WhichReopeningShows()
+    Public Sub LoadParametersToMeter_WritesTheBandSetpoint2AndTheAlarm_WhichReopeningShows()
         Dim Form = Open()
         OnUi(Sub()
                  Form.dataPropBand.Text = "12.5"
+                 Form.dataSetPoint2.Text = "55.5"
                  Form.dataHighTemperatureAlarm.Text = "300"
                  Form.dataHTAlarm.SelectedIndex = 1
                  Form.btnLoadParameters.PerformClick()
@@ -77,7 +78,7 @@ Public Class ParametersTests
 
         Form = Open()
         Try
-            Assert.Equal("12.5 300 1", OnUi(Function() String.Join(" ", Form.dataPropBand.Text, Form.dataHighTemperatureAlarm.Text, Form.dataHTAlarm.SelectedIndex)))
+            Assert.Equal("12.5 55.5 300 1", OnUi(Function() String.Join(" ", Form.dataPropBand.Text, Form.dataSetPoint2.Text, Form.dataHighTemperatureAlarm.Text, Form.dataHTAlarm.SelectedIndex)))
             Assert.True(Meter.HighTempAlarm.Armed)
         Finally
             ' The stand-in's band again, and the alarm off.
@@ -151,6 +152,33 @@ Public Class ParametersTests
     End Sub
 
     <Fact>
+    Public Sub TheZeroOffsetLink_UnlocksTheZero_WhichLoadsAndReadsBack()
+        Dim Form = Open()
+        Try
+            ' Clicked in the middle of the link, where the user sees its text.
+            Dim Middle = OnUi(Function()
+                                  Form.tabParameters.SelectedTab = Form.TabLevel3
+                                  Return New Drawing.Point(Form.llbZeroOffset.Width \ 2, Form.llbZeroOffset.Height \ 2)
+                              End Function)
+            RaiseMouse(Form.llbZeroOffset, "OnMouseDown", Middle.X, Middle.Y)
+            OnUiLater(Sub() RaiseMouse(Form.llbZeroOffset, "OnMouseUp", Middle.X, Middle.Y))
+            Assert.StartsWith("Unlock Calibration: ", AnswerMessage(DialogResult.Yes))
+            Assert.True(WaitFor(Function() Form.btnUnlockZero.Visible))
+            Assert.False(OnUi(Function()
+                                  Form.btnUnlockZero.PerformClick()
+                                  Return Form.dataZero.ReadOnly
+                              End Function))
+            OnUi(Sub()
+                     Form.dataZero.Text = "1.5"
+                     Form.btnLoadParameters.PerformClick()
+                 End Sub)
+            Assert.Equal("1.5", OnUi(Function() Form.dataZero.Text))
+        Finally
+            Close(Form)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheLockLevel_DisablesTheLevelsItLocks()
         Dim Form = Open()
         Try
@@ -163,6 +191,8 @@ Public Class ParametersTests
             Assert.False(OnUi(Function() List.Visible))
             OnUiLater(Sub() ClickLink(Form.llbLockLevel))
             Assert.StartsWith("Unlock Protected Levels: ", AnswerMessage(DialogResult.Yes))
+            ' The link's handler shows the button once the message box has closed.
+            Assert.True(WaitFor(Function() Form.btnLockLevel.Visible))
             OnUi(Sub()
                      Form.btnLockLevel.PerformClick()
                      Form.dataAlarmMode.Select()
