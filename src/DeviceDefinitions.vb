@@ -2776,6 +2776,7 @@ Public Module DeviceDefinitions
             txbLabel.Location = New Point(StartingLocation.X, StartingLocation.Y + 20)
             txbLabel.BorderStyle = BorderStyle.None
             txbLabel.Multiline = True
+            txbLabel.WordWrap = False
             txbLabel.Name = "txb" & MySerialNumber.ToString
             txbLabel.Size = New Size(180, 52)
             txbLabel.TabIndex = 0
