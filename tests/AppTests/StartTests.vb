@@ -15,8 +15,8 @@ Public Class StartTests
         Dim Board = PlugIn(Line10001)
         Assert.Equal(2, Board.NumberOfMeters)
         Assert.False(OnUi(Function() Main.lblSystemMessage.Visible))
-        Assert.Contains("210", OnUi(Function() Board.txbLabel.Text))
         Dim Label As String = OnUi(Function() Board.txbLabel.Text)
+        Assert.Contains("210", Label)
         Assert.Equal(OnUi(Function() Board.txbLabel.GetLineFromCharIndex(Label.IndexOf("SN:"))), OnUi(Function() Board.txbLabel.GetLineFromCharIndex(Label.IndexOf("10001"))))
         For Each Meter In Board.MeterArray
             Assert.True(OnUi(Function() Main.tabDigitalMeter.Controls.Contains(Meter.txbTemperature)))
