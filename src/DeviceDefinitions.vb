@@ -713,26 +713,26 @@ Public Module DeviceDefinitions
                         txbTemperature.ForeColor = Color.LimeGreen
                     End If
                 End If
+            End If
 
-                If LowTempAlarm.Armed = True Then
-                    ' The low alarm starts suppressed and becomes live only after the temperature
-                    ' has reached TriggerValue + 1.0. With a trigger of 20.0, the reading must
-                    ' reach 21.0 first, so a meter that starts cold does not trip at once.
-                    If Data.Temperature <= LowTempAlarm.TriggerValue Then
-                        'Alert
-                        If LowTempAlarm.IsSupresses = False Then
-                            txbTemperature.ForeColor = Color.Red
-                            LowTempAlarm.SetPointWhenAlarmOccured = GetSetpoint()
-                            SetSetpoint(Data.MinimumSetpoint)
-                            ' A low alarm trip always locks, whatever Action holds.
-                            LowTempAlarm.LockForever = True
-                            LowTempAlarm.IsTriggered = True 'to prevent server flucuation in alarm turning on or off
-                        End If
-                    ElseIf LowTempAlarm.IsSupresses = True Then
-                        'allowed to re-arm
-                        If Data.Temperature >= LowTempAlarm.TriggerValue + 1.0 Then
-                            LowTempAlarm.IsSupresses = False
-                        End If
+            If LowTempAlarm.Armed = True Then
+                ' The low alarm starts suppressed and becomes live only after the temperature
+                ' has reached TriggerValue + 1.0. With a trigger of 20.0, the reading must
+                ' reach 21.0 first, so a meter that starts cold does not trip at once.
+                If Data.Temperature <= LowTempAlarm.TriggerValue Then
+                    'Alert
+                    If LowTempAlarm.IsSupresses = False Then
+                        txbTemperature.ForeColor = Color.Red
+                        LowTempAlarm.SetPointWhenAlarmOccured = GetSetpoint()
+                        SetSetpoint(Data.MinimumSetpoint)
+                        ' A low alarm trip always locks, whatever Action holds.
+                        LowTempAlarm.LockForever = True
+                        LowTempAlarm.IsTriggered = True 'to prevent server flucuation in alarm turning on or off
+                    End If
+                ElseIf LowTempAlarm.IsSupresses = True Then
+                    'allowed to re-arm
+                    If Data.Temperature >= LowTempAlarm.TriggerValue + 1.0 Then
+                        LowTempAlarm.IsSupresses = False
                     End If
                 End If
             End If
@@ -1112,7 +1112,7 @@ Public Module DeviceDefinitions
         Public Function GetSetpoint2() As Double
             Dim temp As Double
             temp = GetRegister(&H81)
-            If temp >= -32768 Then
+            If temp > -32768 Then
                 CommError = False
             Else
                 CommError = True
@@ -1327,7 +1327,7 @@ Public Module DeviceDefinitions
         Public Function GetMaximumSetpoint() As Double
             Dim temp As Short
             temp = GetRegister(&H94)
-            If temp >= -32768 Then
+            If temp > -32768 Then
                 Data.MaximumSetpoint = temp / 10.0
                 CommError = False
             Else
@@ -1351,7 +1351,7 @@ Public Module DeviceDefinitions
         Public Function GetMinimumSetpoint() As Double
             Dim temp As Short
             temp = GetRegister(&H96)
-            If temp >= -32768 Then
+            If temp > -32768 Then
                 Data.MinimumSetpoint = temp / 10.0
                 CommError = False
             Else
@@ -1516,7 +1516,7 @@ Public Module DeviceDefinitions
         Public Function GetSpan() As Double
             Dim temp As Short
             temp = GetRegister(&HA1)
-            If temp >= -32768 Then
+            If temp > -32768 Then
                 CommError = False
             Else
                 CommError = True
@@ -1539,7 +1539,7 @@ Public Module DeviceDefinitions
         Public Function GetZero() As Double
             Dim temp As Short
             temp = GetRegister(&HA3)
-            If temp >= -32768 Then
+            If temp > -32768 Then
                 CommError = False
             Else
                 CommError = True
@@ -1891,6 +1891,7 @@ Public Module DeviceDefinitions
                 responceArray = USB.Send(commandArray, 8)
 
                 If Not (commandArray(6) = responceArray(6) And commandArray(7) = responceArray(7)) Then
+                    ExitProgramMode()
                     Return False
                 End If
             Else
@@ -1944,6 +1945,7 @@ Public Module DeviceDefinitions
                     responceArray = USB.Send(commandArray, 8)
 
                     If Not (commandArray(6) = responceArray(6) And commandArray(7) = responceArray(7)) Then
+                        ExitProgramMode()
                         Return False
                     End If
                     count = count + 1
@@ -1995,6 +1997,7 @@ Public Module DeviceDefinitions
                 responceArray = USB.Send(commandArray, 8)
 
                 If Not (commandArray(6) = responceArray(6) And commandArray(7) = responceArray(7)) Then
+                    ExitProgramMode()
                     Return False
                 End If
 
@@ -2044,6 +2047,7 @@ Public Module DeviceDefinitions
 
                     If Not (commandArray(6) = responceArray(6) And commandArray(7) = responceArray(7)) Then
                         CommError = True
+                        ExitProgramMode()
                         Return False
                     End If
                     count = count + 1
@@ -2548,6 +2552,7 @@ Public Module DeviceDefinitions
                 NumberOfMeters = 1
                 MyTC = SensorType.TC_T
                 ModelNumber = ControllerType.Unknown
+                MySerialNumber = ""
                 Name = ""
                 LoadProgress = False
             End If
@@ -2683,7 +2688,7 @@ Public Module DeviceDefinitions
                 If mc Is Nothing Then Exit Sub
 
                 For i = 0 To mc.Count - 1
-                    If mc(i).Contains(SerialNumber) Then
+                    If mc(i).StartsWith(SerialNumber & ",") Then
                         items = mc(i).Split(CChar(","))
                         For j = 0 To NumberOfMeters - 1
                             'Array starts at 0 + first item is SN
@@ -2735,7 +2740,7 @@ Public Module DeviceDefinitions
 
                 If Not mc Is Nothing Then
                     For i = 0 To mc.Count - 1
-                        If mc(i).Contains(SerialNumber) Then
+                        If mc(i).StartsWith(SerialNumber & ",") Then
                             FoundSN = True
                             If Not String.Compare(s, mc(i)) = 0 Then
                                 My.Settings.MeterNames.RemoveAt(i)
@@ -2782,8 +2787,13 @@ Public Module DeviceDefinitions
             txbLabel.TabIndex = 0
 
             Dim s As String
-            s = ModelNumber.ToString.Substring(0, ModelNumber.ToString.IndexOf("_"))
-            s = s & ":  " & ModelNumber.ToString.Substring(ModelNumber.ToString.IndexOf("_") + 1)
+            If ModelNumber.ToString.Contains("_") Then
+                s = ModelNumber.ToString.Substring(0, ModelNumber.ToString.IndexOf("_"))
+                s = s & ":  " & ModelNumber.ToString.Substring(ModelNumber.ToString.IndexOf("_") + 1)
+            Else
+                ' Unknown, the model of the no-controller path, has no underscore.
+                s = ModelNumber.ToString
+            End If
 
             If ModelNumber.ToString.Contains("Timer") Then
                 s = s.Substring(0, s.Length - 5) & " Timer"
@@ -3101,7 +3111,7 @@ RemoveZ:
                 '00r:15-150-20-C-6-00-0000-00-00
                 MyManufactureDate = CStr(s.Chars(0)) & s.Chars(1) & "/" & s.Chars(2) & s.Chars(3) & "/" & s.Chars(4) & s.Chars(5)
                 'assume all IOs installed
-                LoadIOConfiguration("!`")
+                LoadIOConfiguration("``")
             Else
                 'old type
                 '00r:15-150-20-C-6-00-0000-00-00

@@ -268,7 +268,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     Byte, ByVal lngBufferSize As Integer, ByRef lngBytesReturned As Integer) As Integer
 
     Declare Function FT_Write_Bytes Lib "C:\windows\System32\FTD2XX.DLL" _
-    Alias "FT_Write" (ByVal lngHandle As Integer, ByVal lpvBuffer As _
+    Alias "FT_Write" (ByVal lngHandle As Integer, ByRef lpvBuffer As _
     Byte, ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer
 
     Declare Function FT_Write Lib "C:\windows\System32\FTD2XX.DLL" _
@@ -295,6 +295,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     Declare Function FT_GetCommPortNumber Lib "C:\windows\System32\FTD2XX.DLL" (ByVal lgnHandle As Integer, ByRef lngPort As Integer) As Integer
 
     ' Added 10/28/2009
+    ' The driver writes the device's handle through the last argument, so it goes by reference.
     Declare Function FT_GetDeviceInfoDetail Lib "C:\windows\System32\FTD2XX.DLL" (ByVal index As Integer, _
         ByRef lngFlags As Integer, _
         ByRef lngType As Integer, _
@@ -302,7 +303,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
         ByRef lngLocationID As Integer, _
         ByVal serialNumber() As Byte, _
         ByVal description() As Byte, _
-        ByVal lngHandle As Integer) As Integer
+        ByRef lngHandle As Integer) As Integer
     Declare Function FT_GetDeviceInfoDetail Lib "C:\windows\System32\FTD2XX.DLL" (ByVal index As Integer, _
     ByRef lngFlags As Integer, _
     ByRef lngType As Integer, _
@@ -310,7 +311,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     ByRef lngLocationID As Integer, _
   ByVal serialNumber As String, _
   ByVal description As String, _
-  ByVal lngHandle As Integer) As Integer
+  ByRef lngHandle As Integer) As Integer
 
     'FT_EE_ReadEx
     Declare Function FT_EraseEE Lib "C:\windows\System32\FTD2XX.DLL" (ByVal lngHandle As Integer) As Integer
@@ -355,7 +356,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     Public Const RALNOLIO_Description As String = "RALNOLIO USB Interface"
     Public Const RALNOLIO_Type As String = "FT232R"
 
-    Declare Function Sleep Lib "C:\WINNT\System32\kernel32.dll" _
+    Declare Function Sleep Lib "kernel32.dll" _
     Alias "Sleep" (ByVal lngMilliseconds As Integer) As Integer
 
 
@@ -825,17 +826,17 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
                 Do While Now < endReadTime
                     FT_Status = FT_GetQueueStatus(FT_Handle, NumberOfBytesRead)
 
-                    ' The read happens only when exactly replyLength bytes are queued. A reply
-                    ' that stays shorter or grows longer is never read, and the loop runs until
-                    ' ReadTimeout.
-                    If (NumberOfBytesRead = replyLength) Then
-                        Dim replyBytes(NumberOfBytesRead - 1) As Byte
-                        FT_Status = FT_Read(FT_Handle, replyBytes, NumberOfBytesRead, NumberOfBytesReturned)
+                    ' The read happens once replyLength bytes or more are queued, and takes the
+                    ' first replyLength of them. A reply that stays shorter is never read, and the
+                    ' loop runs until ReadTimeout.
+                    If (NumberOfBytesRead >= replyLength) Then
+                        Dim replyBytes(replyLength - 1) As Byte
+                        FT_Status = FT_Read(FT_Handle, replyBytes, replyLength, NumberOfBytesReturned)
 
                         ' The reply is copied only if the whole expected length came back.
                         ' Otherwise the zeroed array is returned.
-                        If FT_Status = FT_OK And NumberOfBytesRead = NumberOfBytesReturned Then
-                            For i = 0 To NumberOfBytesRead - 1
+                        If FT_Status = FT_OK And replyLength = NumberOfBytesReturned Then
+                            For i = 0 To replyLength - 1
                                 loadbuffer(i) = replyBytes(i)
                             Next
                         End If

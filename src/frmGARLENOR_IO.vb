@@ -35,9 +35,8 @@ Public Class frmGARLENOR_IO
         Analog_Count = 0
         For index = 0 To 5
             If Meter.MyController.UserIO.Configuration(index).Enabled And Meter.MyController.UserIO.Configuration(index).IsOutput Then
-                ' "None" is added to the output lists only when configuration slot 0 is an enabled
-                ' output.
-                If index = 0 Then
+                ' "None" is added to the output lists once, before the first enabled output.
+                If Analog_Count = 0 Then
                     DirectCast(dgvTemperature.Rows(0).Cells(2), DataGridViewComboBoxCell).Items.Add("None")
                     DirectCast(dgvTemperature.Rows(1).Cells(2), DataGridViewComboBoxCell).Items.Add("None")
                     DirectCast(dgvTemperature.Rows(2).Cells(2), DataGridViewComboBoxCell).Items.Add("None")
@@ -120,6 +119,10 @@ Public Class frmGARLENOR_IO
                 dgvTemperature.Rows(counta).Cells(2).ReadOnly = False
                 dgvTemperature.Rows(counta).Cells(3).ReadOnly = False
                 dgvTemperature.Rows(counta).Cells(4).ReadOnly = False
+                ' Suppress Until SP shows its saved state, and a "Below" rule unlocks it, as the
+                ' column 0 handler does.
+                dgvTemperature.Rows(counta).Cells(5).Value = Meter.Ramp.ProtectedUserIO_TemperatureEvents(counta).Suppressed
+                dgvTemperature.Rows(counta).Cells(5).ReadOnly = Not Meter.Ramp.ProtectedUserIO_TemperatureEvents(counta).Condition = DeviceDefinitions.TemperatureStates.Below
             End If
         Next
 
@@ -252,8 +255,9 @@ Public Class frmGARLENOR_IO
             Meter.Ramp.UserIO_InputEvents(counta).EventHasBeenRespondedTo = False
             Meter.Ramp.ProtectedUserIO_InputEvents(counta).EventHasBeenRespondedTo = False
             ' Load fills column 0 of every row with "None", so the ToString call here has a value
-            ' to read.
-            If Not dgvLogic.Rows(counta).Cells(0).Value.ToString = "None" Then
+            ' to read. A "Change SP" row is stored only with a numeric setpoint, as a temperature
+            ' row only with a numeric temperature.
+            If Not dgvLogic.Rows(counta).Cells(0).Value.ToString = "None" AndAlso (Not dgvLogic.Rows(counta).Cells(2).Value.ToString.Contains("SP") OrElse GeneralCode.IsDouble(dgvLogic.Rows(counta).Cells(4).Value, Double.MinValue, Double.MaxValue)) Then
                 Temp1 = dgvLogic.Rows(counta).Cells(0).Value.ToString()
                 Input_Output = GeneralCode.ExtractNumberFromString(Temp1)
                 Meter.Ramp.UserIO_InputEvents(counta).Input = CType(Input_Output, Integer) - 1

@@ -268,11 +268,11 @@ Public Class frmLogging
 
     'all numeric values in the boxes must be entered before running
     Private Function TestReady() As Boolean
-        ' Checks only the boxes of the active mode. The minimums of 1 second and 0.1 degree match
-        ' the form labels.
+        ' Checks only the boxes of the mode that FormClosing takes: smart logging when its box is
+        ' checked, else standard. The minimums of 1 second and 0.1 degree match the form labels.
         Dim b As Boolean = True
 
-        If ckbStandardLog.Checked = True Then           'active, cannot do smart log
+        If ckbSmartLog.Checked = False Then             'standard, cannot do smart log
             If GeneralCode.IsDouble(txbStandardInterval.Text, 1, Double.MaxValue) = False Then
                 ' Clearing a failed box shows the user which entry to redo.
                 Me.txbStandardInterval.Text = ""

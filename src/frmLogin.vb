@@ -127,6 +127,9 @@ Public Class frmLogin
     Private Sub btnAddUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddUser.Click
         If txbNewUser.Text.Length < 2 Or txbNewPassword.Text.Length < 6 Then
             MessageBox.Show("You must enter a full user name and a password with a lenght of at least 6 charactors.", "Incomplete Data", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+        ElseIf TotalUsers > 47 Then
+            ' Users holds 48 users.
+            MessageBox.Show("No more than 48 users can be registered.", "Too Many Users", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Else
             ChangesWereMade = True
 

@@ -473,14 +473,16 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Picks the lowest-index controller whose StartingLocation.Y is within 150 px of the point.
-    ''' With controllers 120 px apart, a point can be in range of two, and the earlier one wins.
+    ''' myPoint is the menu's place on the screen, taken here into the Digital Display tab's
+    ''' coordinates. Controllers stand 120 px apart, so the point is on the first one, in slot
+    ''' order, whose 120 px band from its StartingLocation.Y reaches below the point.
     ''' </summary>
     Private Function FindClickedController(ByVal myPoint As Point) As DeviceDefinitions.Controller
         Dim X As Integer
+        myPoint = tabDigitalMeter.PointToClient(myPoint)
         For X = 0 To 7
             If (Not (ControllerArray(X) Is Nothing)) Then
-                If (Math.Abs((ControllerArray(X).StartingLocation.Y - myPoint.Y)) <= 150) Then
+                If (myPoint.Y - ControllerArray(X).StartingLocation.Y < 120) Then
                     Exit For
                 End If
             Else
@@ -491,12 +493,14 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Same rule along X for the six meter positions, with a 152 px tolerance.
+    ''' The first of the controller's meters whose Location.X is within 152 px of the point, in the
+    ''' tab's coordinates too.
     ''' </summary>
     Private Function FindClickedMeter(ByVal myPoint As Point) As Integer
         Dim MyController As DeviceDefinitions.Controller
         Dim z As Integer
         MyController = FindClickedController(myPoint)
+        myPoint = tabDigitalMeter.PointToClient(myPoint)
         For z = 0 To 5
             If (Math.Abs((MyController.MeterArray(z).Location.X - myPoint.X)) <= 152) Then
                 Exit For

@@ -162,6 +162,8 @@ Partial Public Class frmMain
         Dim temp As String = ""
         Dim x As Integer
         Dim y As Integer
+        ' The device-list index where the scan found each controller's serial, by slot.
+        Dim ListIndex(7) As Integer
 
         Try
             'default all controlleres to usb disconnected
@@ -196,6 +198,7 @@ Partial Public Class frmMain
                                 ' "new device" flag for this device.
                                 If ControllerArray(x).SerialNumber = SN Then
                                     ControllerArray(x).IsUSBDetected = True
+                                    ListIndex(x) = y
                                     device_detected = False
                                     Exit For
                                 End If
@@ -226,7 +229,10 @@ Partial Public Class frmMain
                                 FTDI.FT_Close(ControllerArray(x).MyHandle)
 
                                 DelayMS(20)
-                                If FTDI.FT_Open(x, IndexOfFTProduct) = FTDI.FT_STATUS.FT_OK Then
+                                If FTDI.FT_Open(ListIndex(x), IndexOfFTProduct) = FTDI.FT_STATUS.FT_OK Then
+                                    ' The controller talks through the newly opened handle.
+                                    ControllerArray(x).MyHandle = IndexOfFTProduct
+                                    ControllerArray(x).USB.FT_Handle = IndexOfFTProduct
                                     ' Counts as regained only if the reopen reply contains this
                                     ' controller's own serial number. Then every meter is
                                     ' recreated so its state and controls exist again.
@@ -484,22 +490,22 @@ Partial Public Class frmMain
 
 #Region "menu routines"
     ''' <summary>
-    ''' Maps a screen point to the first controller, in slot order, whose StartingLocation.Y is
-    ''' within 150 pixels of it. For example, with controllers at Y 25 and 145, a point at Y 200
-    ''' matches the second. If nothing matches, the loop stops at the first empty slot and returns
-    ''' its Nothing.
+    ''' Maps a screen point, taken into the Digital Display tab's coordinates, to the first
+    ''' controller, in slot order, whose 120-pixel band from its StartingLocation.Y reaches below
+    ''' it. For example, with controllers at Y 25 and 145, a point at Y 200 matches the second. A
+    ''' point below every band stops at the first empty slot and returns its Nothing.
     ''' </summary>
     Private Function FindClickedController(ByVal myPoint As Point) As Controller
         Dim i As Integer
 
+        myPoint = tabDigitalMeter.PointToClient(myPoint)
         For i = 0 To 7
             'this targeted the controller being right clicked on
             ' within a certain number of pixsils
             If ControllerArray(i) IsNot Nothing Then
 
-                ' The 150-pixel window is wider than half the 120-pixel spacing, so neighbouring
-                ' windows overlap and the earlier slot wins.
-                If Math.Abs(ControllerArray(i).StartingLocation.Y - myPoint.Y) <= 150 Then
+                ' Controllers stand 120 pixels apart, so each band ends where the next begins.
+                If myPoint.Y - ControllerArray(i).StartingLocation.Y < 120 Then
                     Exit For
                 End If
             Else
@@ -512,12 +518,13 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Finds the controller first, then returns the index of the first of meters 0 to 5 whose
-    ''' Location.X is within 152 pixels of the point. If none matches, the result is 6.
+    ''' Location.X is within 152 pixels of the point, in the tab's coordinates too.
     ''' </summary>
     Private Function FindClickedMeter(ByVal myPoint As Point) As Integer
 
         Dim MyController As Controller
         MyController = FindClickedController(myPoint)      'grab right clicked object
+        myPoint = tabDigitalMeter.PointToClient(myPoint)
         Dim i As Integer
         'Now find meter by locating where the cursor was clicked
         For i = 0 To 5

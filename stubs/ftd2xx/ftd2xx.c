@@ -20,6 +20,7 @@
 #define FT_OK 0
 #define FT_INVALID_HANDLE 1
 #define FT_DEVICE_NOT_FOUND 2
+#define FT_DEVICE_NOT_OPENED 3
 #define FT_IO_ERROR 4
 #define MAX_BOARDS 16
 #define MAX_METERS 9
@@ -223,9 +224,9 @@ int FT_CreateDeviceInfoList(int *numDevs)
 }
 
 int FT_GetDeviceInfoDetail(int index, int *flags, int *type, int *id, int *locId,
-                           char *serial, char *description, int handle)
+                           char *serial, char *description, int *handle)
 {
-    (void)handle;   /* passed by value: never written through */
+    (void)handle;   /* left as it is */
     if (index < 0 || index >= ndevices) return FT_DEVICE_NOT_FOUND;
     Board *b = &boards[order[index]];
     *flags = 0;
@@ -241,6 +242,8 @@ int FT_Open(int index, int *handle)
 {
     static int next = 1;    /* a handle is never given twice, so a dead one stays dead */
     if (index < 0 || index >= ndevices) return FT_DEVICE_NOT_FOUND;
+    for (int h = 1; h < next; h++)     /* as the driver, a device is open once at a time */
+        if (handles[h] == order[index] + 1) return FT_DEVICE_NOT_OPENED;
     if (next >= MAX_HANDLES) return FT_IO_ERROR;
     handles[next] = order[index] + 1;
     *handle = next++;

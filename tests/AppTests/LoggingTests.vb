@@ -131,6 +131,11 @@ Public Class LoggingTests
         ' FormClosing ends with Application.DoEvents, which would take a click made at once into the
         ' close that it has just cancelled.
         Threading.Thread.Sleep(300)
+        ' With neither mode ticked, the run would be standard: its empty interval is refused too.
+        OnUi(Sub() Form.ckbStandardLog.Checked = False)
+        OnUiLater(Sub() Form.btnBegin.PerformClick())
+        Assert.Equal("Input Incomplete: Logging data is not complete.", Answer(DialogResult.OK))
+        Threading.Thread.Sleep(300)
         OnUi(Sub() Form.txbStandardInterval.Text = "1")
         OnUiLater(Sub() Form.btnBegin.PerformClick())
         Assert.StartsWith("Logging Not Complete: No meters are selected", Answer(DialogResult.Yes))

@@ -48,6 +48,7 @@ Public Class MenuTests
     <Fact>
     Public Sub NameMeter_SavesTheName_WhichTheControllerRecalls()
         Dim Saved As String() = OnUi(Function() Global.My.MySettings.Default.MeterNames.Cast(Of String)().ToArray())
+        Dim Corner As Drawing.Point = OnUi(Function() Main.Location)
         Try
             OnUi(Sub() Global.My.MySettings.Default.MeterNames.Clear())
             ClickMeterMenu(Meter, Main.cmsNameMeter)
@@ -71,8 +72,15 @@ Public Class MenuTests
             AnswerInput("")
             Assert.True(WaitFor(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal)))
             Assert.Equal("Oven B", OnUi(Function() Meter.Name))
+
+            ' The menu names its own meter with the window away from the screen's corner.
+            OnUi(Sub() Main.Location = New Drawing.Point(Corner.X + 150, Corner.Y + 80))
+            ClickMeterMenu(Meter, Main.cmsNameMeter)
+            AnswerInput("Oven C")
+            Assert.True(WaitFor(Function() Meter.Name = "Oven C"))
         Finally
             OnUi(Sub()
+                     Main.Location = Corner
                      Global.My.MySettings.Default.MeterNames.Clear()
                      Global.My.MySettings.Default.MeterNames.AddRange(Saved)
                  End Sub)
@@ -107,6 +115,32 @@ Public Class MenuTests
             Assert.Equal(Room + 10, OnUi(Function() Meter.GetSetpoint()))
         Finally
             OnUi(Sub() Meter.HighTempAlarm.Armed = False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A low alarm acts with the high alarm unarmed: live once the reading has been a degree above
+    ''' it, it lowers the setpoint when the reading falls to it; Reset Alarm puts the setpoint back.
+    ''' </summary>
+    <Fact>
+    Public Sub ResetAlarm_ClearsATrippedLowAlarm_ArmedWithoutTheHighAlarm()
+        Dim Room As Double = Math.Round(OnUi(Function() Meter.Data.Temperature))
+        Try
+            OnUi(Sub()
+                     Meter.LowTempAlarm.TriggerValue = Room - 3
+                     Meter.LowTempAlarm.Armed = True
+                 End Sub)
+            Assert.True(WaitFor(Function() Not Meter.LowTempAlarm.IsSupresses))
+            OnUi(Sub() Meter.SetSetpoint(Room - 10))
+            Assert.True(WaitFor(Function() Meter.LowTempAlarm.IsTriggered))
+            Assert.Equal(Room - 10, OnUi(Function() Meter.LowTempAlarm.SetPointWhenAlarmOccured))
+            Assert.Equal(OnUi(Function() Meter.Data.MinimumSetpoint), OnUi(Function() Meter.GetSetpoint()))
+
+            ClickMeterMenu(Meter, Main.cmsResetAlarm)
+            Assert.True(WaitFor(Function() Not Meter.LowTempAlarm.IsTriggered))
+            Assert.Equal(Room - 10, OnUi(Function() Meter.GetSetpoint()))
+        Finally
+            OnUi(Sub() Meter.LowTempAlarm.Armed = False)
         End Try
     End Sub
 

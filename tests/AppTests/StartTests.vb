@@ -1,7 +1,8 @@
 Imports System.IO
 
 Public Class StartTests
-    Private Const Line10001 As String = "00010001:210-K-SF-2-071412-`("
+    ' Four dashes: an identity with no field for the GARLENOR-IO module, which is then taken as installed.
+    Private Const Line10001 As String = "00010001:210-K-SF-2-071412"
 
     <Fact>
     Public Sub Start_CreatesTheDataFolderAndSearches()
@@ -18,6 +19,7 @@ Public Class StartTests
         Dim Label As String = OnUi(Function() Board.txbLabel.Text)
         Assert.Contains("210", Label)
         Assert.Equal(OnUi(Function() Board.txbLabel.GetLineFromCharIndex(Label.IndexOf("SN:"))), OnUi(Function() Board.txbLabel.GetLineFromCharIndex(Label.IndexOf("10001"))))
+        Assert.True(Board.UserIO.IsInstalled AndAlso Board.UserIO.Configuration.All(Function(c) c.Enabled))
         For Each Meter In Board.MeterArray
             Assert.True(OnUi(Function() Main.tabDigitalMeter.Controls.Contains(Meter.txbTemperature)))
         Next
@@ -25,6 +27,29 @@ Public Class StartTests
         Dim First As Double = OnUi(Function() Board.MeterArray(0).Data.Temperature)
         Assert.True(WaitFor(Function() Board.MeterArray(0).Data.Temperature > First))
         Assert.Equal(Board.MeterArray(0).Data.Temperature.ToString("0.0"), OnUi(Function() Board.MeterArray(0).txbTemperature.Text))
+    End Sub
+
+    ''' <summary>
+    ''' A board that gives no identity (here a handle that answers nothing) is a controller of the
+    ''' Unknown model with one meter, whose failed reads leave its setpoint limits as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub ABoardThatGivesNoIdentity_IsAnUnknownModel_WhoseFailedReadsKeepItsLimits()
+        Dim Away As New Drawing.Point(10, 2000)
+        Try
+            Dim Board As DeviceDefinitions.Controller = OnUi(Function() New DeviceDefinitions.Controller(0, Away))
+            Dim Meter = Board.MeterArray.Single()
+            Assert.Equal("Unknown", OnUi(Function() Board.txbLabel.Text).Trim())
+            Dim Limits = OnUi(Function() {Meter.Data.MinimumSetpoint, Meter.Data.MaximumSetpoint})
+            Assert.Equal(Limits, OnUi(Function() {Meter.GetMinimumSetpoint(), Meter.GetMaximumSetpoint()}))
+            Assert.True(OnUi(Function() Meter.CommError))
+        Finally
+            OnUi(Sub()
+                     For Each Placed In Main.tabDigitalMeter.Controls.Cast(Of Control)().Where(Function(c) c.Top >= Away.Y).ToList()
+                         Main.tabDigitalMeter.Controls.Remove(Placed)
+                     Next
+                 End Sub)
+        End Try
     End Sub
 
     <Fact>
@@ -57,6 +82,13 @@ Public Class StartTests
         Assert.True(WaitFor(Function() Boards(0).IsPICDetected))
         Dim Regained As Double = OnUi(Function() Boards(1).MeterArray(0).Data.Temperature)
         Assert.True(WaitFor(Function() Boards(1).MeterArray(0).Data.Temperature <> Regained))
+
+        ' The meters' menu, opened near the top of the later slot's reading, is for that meter.
+        Dim Later = Boards(1).MeterArray(0)
+        ClickMeterMenu(Later, Main.cmsEnterSetpoint)
+        Assert.True(WaitFor(Function() Later.EditingSetpoint))
+        RaiseMouse(Later.RedStar, "OnMouseUp", 5, 5)
+        Assert.True(WaitFor(Function() Not Later.EditingSetpoint))
     End Sub
 
 End Class

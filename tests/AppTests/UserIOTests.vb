@@ -142,7 +142,7 @@ Public Class UserIOTests
     End Sub
 
     <Fact>
-    Public Sub ReopeningTheFormAndUploading_KeepsTheInputEvent()
+    Public Sub ReopeningTheFormAndUploading_KeepsTheInputEventAndASuppressedBelowRule()
         Dim Board = BoardWithModule(), Meter = Board.MeterArray(0)
         Try
             OnUi(Sub() Board.TurnOffUserOutput(1))
@@ -151,11 +151,16 @@ Public Class UserIOTests
                      Form.dgvLogic.Rows(0).Cells(0).Value = "Input 1"
                      Form.dgvLogic.Rows(0).Cells(1).Value = "Goes High"
                      Form.dgvLogic.Rows(0).Cells(2).Value = "Turn Outlet 2"
+                     Form.dgvTemperature.Rows(0).Cells(0).Value = "Below"
+                     Form.dgvTemperature.Rows(0).Cells(1).Value = "5"
+                     Form.dgvTemperature.Rows(0).Cells(5).Value = True
                      Form.btnUpload.PerformClick()
                  End Sub)
             ClickMeterMenu(Meter, Main.cmuKEMIOfrm)
             Form = WaitForProgramForm()
+            Assert.False(OnUi(Function() Form.dgvTemperature.Rows(0).Cells(5).ReadOnly))
             OnUi(Sub() Form.btnUpload.PerformClick())
+            Assert.True(OnUi(Function() Meter.Ramp.ProtectedUserIO_TemperatureEvents(0).IsLoaded AndAlso Meter.Ramp.ProtectedUserIO_TemperatureEvents(0).Suppressed))
             SetInput1(True)
             Assert.True(WaitFor(Function() Board.UserIO.OutputStates(1) = IOOutputStates.IO_On))
         Finally
@@ -177,8 +182,12 @@ Public Class UserIOTests
                      Form.dgvLogic.Rows(0).Cells(1).Value = "Goes High"
                      Form.dgvLogic.Rows(0).Cells(4).Value = "30"
                      Form.dgvLogic.Rows(0).Cells(5).Value = "Non-Latching"
+                     ' A setpoint that is not a number leaves its rule out, and the form closes.
+                     Form.dgvLogic.Rows(1).Cells(0).Value = "Input 2"
+                     Form.dgvLogic.Rows(1).Cells(4).Value = "abc"
                      Form.btnUpload.PerformClick()
                  End Sub)
+            Assert.False(OnUi(Function() Form.Visible OrElse Meter.Ramp.ProtectedUserIO_InputEvents(1).IsLoaded))
             SetInput1(True)
             Assert.True(WaitFor(Function() Meter.Data.Setpoint = 30))
             SetInput1(False)
