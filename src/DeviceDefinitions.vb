@@ -1741,7 +1741,6 @@ Public Module DeviceDefinitions
         Private Function GetRegister(ByVal register As Integer) As Short
             Dim comPacketCount As Integer
             Dim RegisterData1 As Short
-            Dim RegisterData2 As Short
             RegisterData1 = -32768
             Dim CommandArray(7) As Byte 'bytes SENT
             Dim ResponceArray(6) As Byte 'bytes RECEIVED
@@ -1749,8 +1748,7 @@ Public Module DeviceDefinitions
 
             ' In test mode no frame is sent and every register reads as 3.
             If frmMain.TestMode Then
-                RegisterData2 = &H3S
-                Return RegisterData2
+                Return &H3S
             End If
 
             Try
@@ -1853,9 +1851,6 @@ Public Module DeviceDefinitions
 
             Dim commandArray(7) As Byte
             Dim responceArray(7) As Byte
-            Dim count As Integer
-
-            count = 0
 
             ' Test mode reports success without sending anything.
             If frmMain.TestMode Then
@@ -1970,9 +1965,7 @@ Public Module DeviceDefinitions
         Public Function WriteBitRegister(ByVal register As Integer, ByVal value As Integer) As Boolean
             Dim commandArray(7) As Byte
             Dim responceArray(7) As Byte
-            Dim count As Integer
 
-            count = 0
             If EnterProgramMode() = True Then
 
                 commandArray(0) = CType(Address, Byte)
@@ -2071,10 +2064,8 @@ Public Module DeviceDefinitions
             Dim commandArray(7) As Byte
             Dim responceData As Short
 
-            responceData = 0
             If frmMain.TestMode Then
-                responceData = 1
-                Return responceData
+                Return 1
             End If
 
             Try
@@ -2496,8 +2487,6 @@ Public Module DeviceDefinitions
         Public Name As String
         Public ProcessEventsRequested As Boolean
 
-        Private WithEvents MyMeter As DigitalMeter
-
         Public UserMeterNames As MeterNames
         Public UserIO As MyIODef 'User Inputs and Outputs
         Public Structure MyIOConfig
@@ -2843,7 +2832,6 @@ Public Module DeviceDefinitions
         Public ReadOnly Property ModelName() As String
             Get
                 Dim s As String
-                s = ""
                 Select Case ModelNumber
                     Case ControllerType.Model_150
                         s = "Model 150"

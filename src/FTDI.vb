@@ -1,7 +1,4 @@
 Option Explicit On
-Imports System.Threading
-Imports System.IO.Ports
-Imports System.Runtime.InteropServices
 
 
 Namespace TordaNo
@@ -650,7 +647,6 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
     Public Function Send(command As String, ByRef reply As String, Optional expectedChars As Integer = Integer.MaxValue) As Boolean
         Dim NumberOfBytesReturned As Integer
         Dim NumberOfBytesRead As Integer
-        Dim LoopCount As Integer = 0
         Dim buffer As String
         Dim time As DateTime
         Dim BytesWritten As Integer
@@ -693,7 +689,6 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
                         Return True
                     End If
                     'if there is no new line and it isn't the length we need, we are probably in the process of reading the com buffer - wait till it loads completely
-                    Send = False
                     ' The short pause lets the rest of a partly arrived reply reach the queue
                     ' before the next poll.
                     DelayMS(10)
@@ -719,7 +714,6 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
         ' only transmits data to the serial port there is no need to optimize the routine.
         Dim NumberOfBytesReturned As Integer
         Dim NumberOfBytesRead As Integer
-        Dim TotalLengthRead As Integer
         Dim Reply As String = ""
         Dim BytesWritten As Integer
         Dim StartTime As DateTime
@@ -788,8 +782,6 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
         ' write, a short read or an exception it is returned still zeroed, so callers cannot tell
         ' these cases from an all-zero reply.
         Dim loadbuffer(replyLength - 1) As Byte
-        Dim TotalLengthRead As Integer = 0
-        Dim buffer As String = ""
         Dim singleChar As Char
         Dim i As Integer
         Dim strCommand As String = ""

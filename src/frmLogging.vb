@@ -5,7 +5,6 @@ Namespace TordaNo
 ''' </summary>
 Public Class frmLogging
 
-    Private FileName As String
     ''' <summary>
     ''' Holds 16 entries. Index j is the same as the grid row index, so MetersListed(j) is the meter
     ''' shown in row j.
@@ -19,7 +18,6 @@ Public Class frmLogging
     Private Sub frmLogging_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'setup table
         Dim i, j, k As Integer
-        Dim b As Boolean
 
         j = 0
         ProModeIsActive = False
@@ -80,8 +78,8 @@ Public Class frmLogging
 
     'if a meter is selected for logging, then collect all meters together to log
     Private Sub frmLogging_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim i, j, k As Integer
-        Dim b1, b2, b3, b8 As Boolean
+        Dim j As Integer
+        Dim b1, b8 As Boolean
 
         b8 = False
         ' Yes closes without logging. No cancels the close and keeps the form open.

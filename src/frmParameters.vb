@@ -1,5 +1,4 @@
 Imports tordano.DeviceDefinitions
-Imports TordaNo.Functions
 Imports System.IO.Ports
 Imports System.Threading
 Imports System.ComponentModel
