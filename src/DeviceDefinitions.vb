@@ -1258,9 +1258,7 @@ Public Module DeviceDefinitions
 
 
         Public Sub SetSetpointTwoMode(ByVal value As SetPointTwoModes)
-            Dim temp As Integer
-            temp = value
-            If WriteRegister(&H192, temp) = True Then
+            If WriteRegister(&H192, value) = True Then
                 CommError = False
             Else
                 CommError = True
@@ -1281,9 +1279,7 @@ Public Module DeviceDefinitions
 
 
         Public Sub SetSetpointTwoSecondMode(ByVal value As SetPointSecondModes)
-            Dim temp As Integer
-            temp = value
-            If WriteRegister(&H193, temp) = True Then
+            If WriteRegister(&H193, value) = True Then
                 CommError = False
             Else
                 CommError = True
@@ -1337,10 +1333,8 @@ Public Module DeviceDefinitions
         End Function
 
         Public Sub SetMaximumSetpoint(ByVal value As Double)
-            Dim tempValue As Integer
             value = EnforceLimits(value, Data.SensorMinimum, Data.SensorMaximum)
-            tempValue = CInt(value * 10.0)
-            If WriteRegister(&H94, tempValue) = True Then
+            If WriteRegister(&H94, CInt(value * 10.0)) = True Then
                 Data.MaximumSetpoint = value
                 CommError = False
             Else
@@ -1361,10 +1355,8 @@ Public Module DeviceDefinitions
         End Function
 
         Public Sub SetMinimumSetpoint(ByVal value As Double)
-            Dim tempValue As Integer
             value = EnforceLimits(value, Data.SensorMinimum, Data.SensorMaximum)
-            tempValue = CInt(value * 10.0)
-            If WriteRegister(&H96, tempValue) = True Then
+            If WriteRegister(&H96, CInt(value * 10.0)) = True Then
                 Data.MinimumSetpoint = value
                 CommError = False
             Else
@@ -1521,7 +1513,7 @@ Public Module DeviceDefinitions
             Else
                 CommError = True
             End If
-            Return CType(temp / 10.0, Double)
+            Return temp / 10.0
         End Function
 
         ''' <summary>
@@ -1544,7 +1536,7 @@ Public Module DeviceDefinitions
             Else
                 CommError = True
             End If
-            Return CType(temp / 10.0, Double)
+            Return temp / 10.0
         End Function
 
 
@@ -1693,7 +1685,7 @@ Public Module DeviceDefinitions
                     odd = myInt And &H1S
                     ' Masking after the shift keeps myInt within 16 bits, so the 0xA001 XOR never
                     ' reaches higher bits.
-                    myInt = CInt((myInt >> 1) And &H7FFFS)
+                    myInt = (myInt >> 1) And &H7FFFS
 
                     'decide wheather to XOR with0xA001
                     'myInt is &HFFFF << do not have to worry about bit 16
@@ -1801,7 +1793,7 @@ Public Module DeviceDefinitions
 
                     ' The two bytes are joined as a Short, so the sign is kept. A high byte of
                     ' 0xFF and a low byte of 0x9C give -100, which callers read as -10.0.
-                    RegisterData1 = CType(((RegisterData1 << 8S) + ResponceArray(4)), Short)
+                    RegisterData1 = (RegisterData1 << 8S) + ResponceArray(4)
 
                     comPacketCount += 1
                 Else
@@ -2555,9 +2547,7 @@ Public Module DeviceDefinitions
                 ' their addresses start at 1.
                 meterTempLoc.X = StartingLocation.X + 180 + counter * 180
                 meterTempLoc.Y = StartingLocation.Y
-                Dim myDigitalMeter As New DigitalMeter(USB, Me, counter + 1, meterTempLoc)
-
-                MeterArray(counter) = myDigitalMeter
+                MeterArray(counter) = New DigitalMeter(USB, Me, counter + 1, meterTempLoc)
 
             Next
 

@@ -618,7 +618,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
 
         ' The line must be set to 8 data bits, one stop bit (code 0), no parity, no flow control
         ' and 9600 baud before the first query. Otherwise the reply cannot be read.
-        FT_Status = FT_SetDataCharacteristics(FT_Handle, FT_DATA_BITS_8, 0, 0)
+        FT_Status = FT_SetDataCharacteristics(FT_Handle, FT_DATA_BITS_8, FT_STOP_BITS_1, FT_PARITY_NONE)
         FT_Status = FT_SetFlowControl(FT_Handle, FT_FLOW_NONE, 0, 0)
         FT_Status = FT_SetBaudRate(FT_Handle, FT_BAUD_9600)
 
@@ -716,8 +716,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
         Dim NumberOfBytesRead As Integer
         Dim Reply As String = ""
         Dim BytesWritten As Integer
-        Dim StartTime As DateTime
-        Dim TempTime As DateTime
+        Dim EndTime As DateTime
         Dim SendLength As Integer
 
         ' The carriage return is added here because callers pass the command without a terminator.
@@ -732,9 +731,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
             MessageBox.Show("Unable to write to the device.", "Communication Errors", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End If
 
-        TempTime = Now
-        ' Despite its name, StartTime is the deadline, 500 ms after now.
-        StartTime = TempTime.AddMilliseconds(Convert.ToSingle(500))
+        EndTime = Now.AddMilliseconds(500)
 
         ' Arbitrarily only let this loop for 1/2 second.  If we don't get
         ' a carrage return in 1/2 second something  is wrong.  We 
@@ -746,7 +743,7 @@ pArg2 As Byte(), ByVal Flags As Integer) As Integer
         ' caller.
 
         ' Now we need to get the echoed value to the buffer
-        Do While Now < StartTime
+        Do While Now < EndTime
             FT_Status = FT_GetQueueStatus(FT_Handle, NumberOfBytesRead)
             ' Any successful read of queued bytes ends the method. The bytes read are not
             ' inspected or returned.

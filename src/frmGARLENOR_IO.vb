@@ -99,7 +99,7 @@ Public Class frmGARLENOR_IO
             If Meter.Ramp.ProtectedUserIO_TemperatureEvents(counta).IsLoaded Then
                 ' The enum member names must match the Condition combo items, "Above" and "Below",
                 ' or the cell gets a value the combo does not list.
-                dgvTemperature.Rows(counta).Cells(0).Value = CType(Meter.Ramp.ProtectedUserIO_TemperatureEvents(counta).Condition, DeviceDefinitions.TemperatureStates).ToString
+                dgvTemperature.Rows(counta).Cells(0).Value = Meter.Ramp.ProtectedUserIO_TemperatureEvents(counta).Condition.ToString
                 dgvTemperature.Rows(counta).Cells(1).Value = Meter.Ramp.ProtectedUserIO_TemperatureEvents(counta).Temperature.ToString
                 ' Stored indices count from 0 and the labels count from 1. A stored Output of 2 is
                 ' shown as "Output 3", and SaveIOData subtracts 1 again.

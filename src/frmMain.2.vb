@@ -114,7 +114,6 @@ Partial Public Class frmMain
     Public Sub SizeToScreen()
         'fit the window to the screen
         Dim r As Rectangle
-        r = New Rectangle
         r = My.Computer.Screen.WorkingArea
 
         ' Placing the form at the working-area origin, with the same size, makes it cover that

@@ -172,7 +172,7 @@ Partial Public Class frmMain
                         TmpStr = sSerial.Substring(0, sSerial.IndexOf(vbNullChar))
                         ' Leading "0" characters are stripped before comparing with SerialNumber,
                         ' e.g. "0042A" becomes "42A".
-                        myFT_String = TmpStr.TrimStart(Chr(48))
+                        myFT_String = TmpStr.TrimStart("0"c)
 
                         ' A match marks the controller present. Reaching an empty slot means the
                         ' device is unknown: its list index is kept and i is forced to 100, which
@@ -287,7 +287,7 @@ Partial Public Class frmMain
 
                         Dim xxx As DeviceDefinitions.Controller = New DeviceDefinitions.Controller(ftHandle, Loc)
 
-                        ControllerArray(NextArrayElement) = CType(xxx, DeviceDefinitions.Controller)
+                        ControllerArray(NextArrayElement) = xxx
 
 
                         ControllerArray(NextArrayElement).IsPICDetected = True
@@ -322,8 +322,6 @@ Partial Public Class frmMain
                                 GraphInfo.NextOpenElement += 1
                             End If
                         Next
-
-                        xxx = Nothing
 
                         ' NextArrayElement now equals the controller count. The third controller
                         ' gives LoadChart2Controls(3), and the fourth switches to
@@ -401,7 +399,6 @@ Partial Public Class frmMain
                 ManageGraphCheckBoxes(GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox)
                 GraphInfo.NextOpenElement += 1
             End If
-            xxx = Nothing
         Catch ex As Exception
 
         End Try
@@ -489,7 +486,7 @@ Partial Public Class frmMain
                 Exit For
             End If
         Next
-        Return CType(ControllerArray(X), DeviceDefinitions.Controller)
+        Return ControllerArray(X)
     End Function
 
     ''' <summary>
@@ -692,7 +689,7 @@ Partial Public Class frmMain
                 DeviceDefinitions.MeterInfoClass.TaskIsReady = False
 
                 Dim ThisMeter As DeviceDefinitions.DigitalMeter
-                ThisMeter = DirectCast(DeviceDefinitions.MeterInfoClass.ThisMeter, DeviceDefinitions.DigitalMeter)
+                ThisMeter = DeviceDefinitions.MeterInfoClass.ThisMeter
 
                 If DeviceDefinitions.MeterInfoClass.PendingTask = DeviceDefinitions.MeterInfoClass.MeterTasks.CreateRamp Then
                     LoadRampProgram(ThisMeter)
