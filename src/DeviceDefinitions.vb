@@ -1174,7 +1174,7 @@ Public Module DeviceDefinitions
             Return temp
         End Function
 
-        Public Sub SetCytleTime2(ByVal value As Double)
+        Public Sub SetCycleTime2(ByVal value As Double)
             ' Clamped to 0 to 81 and encoded as in SetCycleTime.
             value = EnforceLimits(value, 0, 81)
             If value <= 9.9 Then value = value * 10 Else value = value + 90
@@ -1669,38 +1669,38 @@ Public Module DeviceDefinitions
             ' This is CRC-16 with the reflected polynomial 0xA001 and a start value of 0xFFFF,
             ' taken over the first length bytes only. The result is low byte first, which is the
             ' order it takes as bytes 6 and 7 of every frame.
-            Dim myBytes(1) As Byte 'holds CRC
-            Dim myInt As Integer  'CRC value
+            Dim CrcBytes(1) As Byte 'holds CRC
+            Dim CrcValue As Integer  'CRC value
             Dim odd As Integer
             Dim i, j As Integer
 
-            myInt = &HFFFF 'set CRC to FFFF
+            CrcValue = &HFFFF 'set CRC to FFFF
             For i = 0 To length - 1
 
-                myInt = command(i) Xor myInt 'XOR in byte from command
+                CrcValue = command(i) Xor CrcValue 'XOR in byte from command
 
                 For j = 1 To 8
 
                     'shift out the LSB of mainData
-                    odd = myInt And &H1S
-                    ' Masking after the shift keeps myInt within 16 bits, so the 0xA001 XOR never
+                    odd = CrcValue And &H1S
+                    ' Masking after the shift keeps CrcValue within 16 bits, so the 0xA001 XOR never
                     ' reaches higher bits.
-                    myInt = (myInt >> 1) And &H7FFFS
+                    CrcValue = (CrcValue >> 1) And &H7FFFS
 
                     'decide wheather to XOR with0xA001
-                    'myInt is &HFFFF << do not have to worry about bit 16
+                    'CrcValue is &HFFFF << do not have to worry about bit 16
                     If odd = 1 Then
-                        myInt = myInt Xor &HA001
+                        CrcValue = CrcValue Xor &HA001
                     End If
                 Next
 
             Next
 
             'assign result to array of bytes.
-            myBytes(0) = CType(&HFFS And myInt, Byte)
-            myBytes(1) = CType((&HFF00 And myInt) >> 8S, Byte)
+            CrcBytes(0) = CType(&HFFS And CrcValue, Byte)
+            CrcBytes(1) = CType((&HFF00 And CrcValue) >> 8S, Byte)
 
-            Return myBytes
+            Return CrcBytes
 
         End Function
 
@@ -1732,8 +1732,8 @@ Public Module DeviceDefinitions
         ''' </summary>
         Private Function GetRegister(ByVal register As Integer) As Short
             Dim comPacketCount As Integer
-            Dim RegisterData1 As Short
-            RegisterData1 = -32768
+            Dim RegisterValue As Short
+            RegisterValue = -32768
             Dim CommandArray(7) As Byte 'bytes SENT
             Dim ResponceArray(6) As Byte 'bytes RECEIVED
             Dim ErrorMessage As String
@@ -1787,17 +1787,17 @@ Public Module DeviceDefinitions
                     comPacketCount += 1
                     ' A single-register reply is 7 bytes: address, function, byte count, data high
                     ' at index 3, data low at index 4, then the two CRC bytes.
-                    RegisterData1 = ResponceArray(3)
+                    RegisterValue = ResponceArray(3)
 
                     comPacketCount += 1
 
                     ' The two bytes are joined as a Short, so the sign is kept. A high byte of
                     ' 0xFF and a low byte of 0x9C give -100, which callers read as -10.0.
-                    RegisterData1 = (RegisterData1 << 8S) + ResponceArray(4)
+                    RegisterValue = (RegisterValue << 8S) + ResponceArray(4)
 
                     comPacketCount += 1
                 Else
-                    RegisterData1 = -32768
+                    RegisterValue = -32768
                 End If
 
             Catch ex As Exception
@@ -1829,7 +1829,7 @@ Public Module DeviceDefinitions
 
             End Try
 
-            Return RegisterData1
+            Return RegisterValue
 
         End Function
 
@@ -2601,22 +2601,22 @@ Public Module DeviceDefinitions
             End If
 
 
-            Dim FiveBitValue As Integer = 32
+            Dim BitValue As Integer = 32
             Dim BitCounter As Integer
 
             UserIO.IsInstalled = False
             For BitCounter = 0 To 5
-                If IOByte1 >= FiveBitValue Then
+                If IOByte1 >= BitValue Then
                     'enabled
                     UserIO.Configuration(BitCounter).Enabled = True
-                    IOByte1 -= FiveBitValue
+                    IOByte1 -= BitValue
                     UserIO.IsInstalled = True
 
                 Else
                     'disabled
                     UserIO.Configuration(BitCounter).Enabled = False
                 End If
-                FiveBitValue = FiveBitValue \ 2
+                BitValue = BitValue \ 2
             Next
 
             IOByte1 = AscW(config(1)) - 33
@@ -2627,14 +2627,14 @@ Public Module DeviceDefinitions
             End If
 
 
-            FiveBitValue = 32
+            BitValue = 32
             For BitCounter = 0 To 5
-                If IOByte1 >= FiveBitValue Then
+                If IOByte1 >= BitValue Then
                     'input
                     UserIO.Configuration(BitCounter).IsOutput = False
                     UserIO.Configuration(BitCounter).OrderNumber = InputOrderPosition
                     InputOrderPosition += 1
-                    IOByte1 -= FiveBitValue
+                    IOByte1 -= BitValue
 
 
                 Else
@@ -2645,7 +2645,7 @@ Public Module DeviceDefinitions
                     OutputOrderPosition += 1
 
                 End If
-                FiveBitValue = FiveBitValue \ 2
+                BitValue = BitValue \ 2
             Next
         End Sub
 
@@ -2656,19 +2656,19 @@ Public Module DeviceDefinitions
         ''' first missing name, and the meters after it keep their current names.
         ''' </summary>
         Public Sub RecallMeterNames()
-            Dim mc As Specialized.StringCollection
+            Dim SavedNames As Specialized.StringCollection
             Dim items() As String
             Dim i As Integer
             Dim j As Integer
 
             Try
                 'if null exit
-                mc = My.Settings.MeterNames
-                If mc Is Nothing Then Exit Sub
+                SavedNames = My.Settings.MeterNames
+                If SavedNames Is Nothing Then Exit Sub
 
-                For i = 0 To mc.Count - 1
-                    If mc(i).StartsWith(SerialNumber & ",") Then
-                        items = mc(i).Split(CChar(","))
+                For i = 0 To SavedNames.Count - 1
+                    If SavedNames(i).StartsWith(SerialNumber & ",") Then
+                        items = SavedNames(i).Split(CChar(","))
                         For j = 0 To NumberOfMeters - 1
                             'Array starts at 0 + first item is SN
                             'Meter ID starts at 1
@@ -2711,17 +2711,17 @@ Public Module DeviceDefinitions
             Next
 
             Try
-                Dim mc As Specialized.StringCollection
+                Dim SavedNames As Specialized.StringCollection
                 Dim FoundSN As Boolean
-                mc = My.Settings.MeterNames
+                SavedNames = My.Settings.MeterNames
 
                 FoundSN = False
 
-                If Not mc Is Nothing Then
-                    For i = 0 To mc.Count - 1
-                        If mc(i).StartsWith(SerialNumber & ",") Then
+                If Not SavedNames Is Nothing Then
+                    For i = 0 To SavedNames.Count - 1
+                        If SavedNames(i).StartsWith(SerialNumber & ",") Then
                             FoundSN = True
-                            If Not String.Compare(s, mc(i)) = 0 Then
+                            If Not String.Compare(s, SavedNames(i)) = 0 Then
                                 My.Settings.MeterNames.RemoveAt(i)
                                 My.Settings.MeterNames.Add(s)
                             End If
@@ -2734,7 +2734,7 @@ Public Module DeviceDefinitions
                     If FoundSN = False Then
                         My.Settings.MeterNames.Add(s)
                         ' Mono saves a list still holding its default value only once it is set.
-                        My.Settings.MeterNames = mc
+                        My.Settings.MeterNames = SavedNames
                         My.Settings.Save()
                     End If
 

@@ -13,7 +13,7 @@ Public Class frmGARLENOR_IO
     Private Sub frmGARLENOR_IO_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim counta As Integer
         Dim index As Integer
-        Dim Analog_Count As Integer = 0
+        Dim IONumber As Integer = 0
         ' There are exactly three rows, one for each of the three event slots, and users cannot
         ' add or delete rows.
         dgvTemperature.Rows.Add(3)
@@ -32,22 +32,22 @@ Public Class frmGARLENOR_IO
             dgvTemperature.Rows(counta).Cells(4).ReadOnly = True
         Next
 
-        Analog_Count = 0
+        IONumber = 0
         For index = 0 To 5
             If Meter.MyController.UserIO.Configuration(index).Enabled And Meter.MyController.UserIO.Configuration(index).IsOutput Then
                 ' "None" is added to the output lists once, before the first enabled output.
-                If Analog_Count = 0 Then
+                If IONumber = 0 Then
                     DirectCast(dgvTemperature.Rows(0).Cells(2), DataGridViewComboBoxCell).Items.Add("None")
                     DirectCast(dgvTemperature.Rows(1).Cells(2), DataGridViewComboBoxCell).Items.Add("None")
                     DirectCast(dgvTemperature.Rows(2).Cells(2), DataGridViewComboBoxCell).Items.Add("None")
                 End If
-                Analog_Count += 1
+                IONumber += 1
                 ' Outputs are numbered by their order among enabled outputs, not by configuration
                 ' slot. If only slots 2 and 4 are enabled outputs, they appear as "Output 1" and
                 ' "Output 2", and are stored as 0 and 1.
-                DirectCast(dgvTemperature.Rows(0).Cells(2), DataGridViewComboBoxCell).Items.Add("Output " & Analog_Count.ToString)
-                DirectCast(dgvTemperature.Rows(1).Cells(2), DataGridViewComboBoxCell).Items.Add("Output " & Analog_Count.ToString)
-                DirectCast(dgvTemperature.Rows(2).Cells(2), DataGridViewComboBoxCell).Items.Add("Output " & Analog_Count.ToString)
+                DirectCast(dgvTemperature.Rows(0).Cells(2), DataGridViewComboBoxCell).Items.Add("Output " & IONumber.ToString)
+                DirectCast(dgvTemperature.Rows(1).Cells(2), DataGridViewComboBoxCell).Items.Add("Output " & IONumber.ToString)
+                DirectCast(dgvTemperature.Rows(2).Cells(2), DataGridViewComboBoxCell).Items.Add("Output " & IONumber.ToString)
                 ' The grid and the not-enabled labels change only if at least one slot is an
                 ' enabled output. Otherwise the grid keeps the designer's Enabled = False.
                 dgvTemperature.Enabled = True
@@ -66,28 +66,28 @@ Public Class frmGARLENOR_IO
 
         ' Starting at 1 and incrementing after the add gives the same 1-based numbering as the
         ' output loop above.
-        Analog_Count = 1
+        IONumber = 1
         For index = 0 To 5
             ' Inputs are the enabled slots that are not outputs, numbered by their order among
             ' enabled inputs in the same way as outputs.
             If Meter.MyController.UserIO.Configuration(index).Enabled And (Not Meter.MyController.UserIO.Configuration(index).IsOutput) Then
-                DirectCast(dgvLogic.Rows(0).Cells(0), DataGridViewComboBoxCell).Items.Add("Input " & Analog_Count.ToString)
-                DirectCast(dgvLogic.Rows(1).Cells(0), DataGridViewComboBoxCell).Items.Add("Input " & Analog_Count.ToString)
-                DirectCast(dgvLogic.Rows(2).Cells(0), DataGridViewComboBoxCell).Items.Add("Input " & Analog_Count.ToString)
-                Analog_Count += 1
+                DirectCast(dgvLogic.Rows(0).Cells(0), DataGridViewComboBoxCell).Items.Add("Input " & IONumber.ToString)
+                DirectCast(dgvLogic.Rows(1).Cells(0), DataGridViewComboBoxCell).Items.Add("Input " & IONumber.ToString)
+                DirectCast(dgvLogic.Rows(2).Cells(0), DataGridViewComboBoxCell).Items.Add("Input " & IONumber.ToString)
+                IONumber += 1
                 dgvLogic.Enabled = True
                 lblNoIO.Visible = False
                 lblNoIO2.Visible = False
             End If
         Next
 
-        Analog_Count = 1
+        IONumber = 1
         For index = 0 To 5
             If Meter.MyController.UserIO.Configuration(index).Enabled And Meter.MyController.UserIO.Configuration(index).IsOutput Then
-                DirectCast(dgvLogic.Rows(0).Cells(2), DataGridViewComboBoxCell).Items.Add("Turn Outlet " & Analog_Count.ToString)
-                DirectCast(dgvLogic.Rows(1).Cells(2), DataGridViewComboBoxCell).Items.Add("Turn Outlet " & Analog_Count.ToString)
-                DirectCast(dgvLogic.Rows(2).Cells(2), DataGridViewComboBoxCell).Items.Add("Turn Outlet " & Analog_Count.ToString)
-                Analog_Count += 1
+                DirectCast(dgvLogic.Rows(0).Cells(2), DataGridViewComboBoxCell).Items.Add("Turn Outlet " & IONumber.ToString)
+                DirectCast(dgvLogic.Rows(1).Cells(2), DataGridViewComboBoxCell).Items.Add("Turn Outlet " & IONumber.ToString)
+                DirectCast(dgvLogic.Rows(2).Cells(2), DataGridViewComboBoxCell).Items.Add("Turn Outlet " & IONumber.ToString)
+                IONumber += 1
                 dgvLogic.Enabled = True
                 lblNoIO.Visible = False
                 lblNoIO2.Visible = False

@@ -79,9 +79,9 @@ Public Class frmLogging
     'if a meter is selected for logging, then collect all meters together to log
     Private Sub frmLogging_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim j As Integer
-        Dim b1, b8 As Boolean
+        Dim AlreadyListed, AnyMeterToLog As Boolean
 
-        b8 = False
+        AnyMeterToLog = False
         ' Yes closes without logging. No cancels the close and keeps the form open.
         If LoggingIsRequested = False Then          'start button was not clicked
             If MessageBox.Show("Do you want to exit without starting data logging?", "Logging Closing", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -113,24 +113,24 @@ Public Class frmLogging
                 End If
 
                 't start logging process
-                Dim b2enabled As Boolean = False                'will be set true if the list has a proMode enabled control
-                Dim b3notenabled As Boolean = False             'set to false if the list has a non-proMode enable control
+                Dim HasProModeMeter As Boolean = False          'will be set true if the list has a proMode enabled control
+                Dim HasStandardMeter As Boolean = False         'will be set true if the list has a non-proMode enable control
                 Dim index As Integer
                 For j = 0 To dgvLogging.RowCount - 1             'run through the datagridview by row
                     ' An unset cell gives Nothing, and CBool of Nothing is False, so untouched
                     ' rows are skipped.
                     If CBool(dgvLogging.Rows(j).Cells(2).Value) And MetersListed(j).IsPowered = True Then            'if the element is checked, log the meter.
-                        b1 = False
+                        AlreadyListed = False
                         ' Compares by reference. A meter already in LogInfo keeps its earlier
                         ' setpoint and power choices, but it still counts as something to log.
                         For index = 0 To frmMain.LogInfo.NextMeterElement - 1           'searches through the meter list to see if this meter is already on list.  
                             If frmMain.LogInfo.MeterData(index).Meter Is MetersListed(j) Then       'comparing the clases, not by values
-                                b1 = True
-                                b8 = True           'got to show that even if there is an error, at least 1 channel can still be logged
+                                AlreadyListed = True
+                                AnyMeterToLog = True           'got to show that even if there is an error, at least 1 channel can still be logged
                                 Exit For
                             End If
                         Next
-                        If b1 = False Then       'Not in the list, so add it to the list.  If b1 = true, then nothing needs to be done since it is already there.
+                        If AlreadyListed = False Then       'Not in the list, so add it to the list.  If AlreadyListed = true, then nothing needs to be done since it is already there.
                             ' LogInfo holds at most 32 meters. Each meter over the cap shows its
                             ' own error and is skipped.
                             If frmMain.LogInfo.NextMeterElement < 32 Then
@@ -154,13 +154,13 @@ Public Class frmLogging
 
                                 'determine which are enabled and not enabled for output in a GMP format that is not modifiable
                                 If frmMain.LogInfo.MeterData(frmMain.LogInfo.NextMeterElement).Meter.MyController.IsProMode Or frmMain.LogInfo.RunInProMode = True Then
-                                    b2enabled = True
+                                    HasProModeMeter = True
                                 Else
-                                    b3notenabled = True
+                                    HasStandardMeter = True
                                 End If
 
                                 frmMain.LogInfo.NextMeterElement += 1                        'added a meter, so increment the location in the array
-                                b8 = True
+                                AnyMeterToLog = True
                             Else
                                 MessageBox.Show("Maximum number of meters has been added to the logging array", "Meter Addition Cancelled", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                             End If
@@ -170,11 +170,11 @@ Public Class frmLogging
 
                 'Determine if the data collected is GMP compliant.
                 'if a mix of enabled and non-enabled, then force the logger to record it as non-enabled, and secure data collection is not used.
-                If (b2enabled = True) And (b3notenabled = True) Then
+                If (HasProModeMeter = True) And (HasStandardMeter = True) Then
                     ' A mix of enabled and non-enabled meters always forces standard logging.
                     MessageBox.Show("GMP qualified data can not be collected when Enabled and Nonenabled controllers log data at the same time." & vbCrLf & "Non-GMP data will be collected.", "Standard Data Logging", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     frmMain.LogInfo.RunInProMode = False
-                ElseIf (b2enabled = True) And (b3notenabled = False) Then
+                ElseIf (HasProModeMeter = True) And (HasStandardMeter = False) Then
                     ' On Yes, this form only shows the login dialog and leaves RunInProMode as it
                     ' is. On No, it clears RunInProMode.
                     If MessageBox.Show("Do you want to log GMP compliant data?  Select NO for standard data logging.", "Collect Secure Data", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
@@ -184,13 +184,13 @@ Public Class frmLogging
                     Else
                         frmMain.LogInfo.RunInProMode = False
                     End If
-                ElseIf (b2enabled = False) And (b3notenabled = True) Then
+                ElseIf (HasProModeMeter = False) And (HasStandardMeter = True) Then
                     frmMain.LogInfo.RunInProMode = False
                 End If
 
-                ' b8 is False only when no meter was added or found already listed. Answering Yes
-                ' closes with nothing new to log.
-                If b8 = False Then
+                ' AnyMeterToLog is False only when no meter was added or found already listed.
+                ' Answering Yes closes with nothing new to log.
+                If AnyMeterToLog = False Then
                     If MessageBox.Show("No meters are selected for logging.  Do you want to continue exiting?", "Logging Not Complete", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                         e.Cancel = True
                     End If
@@ -268,25 +268,25 @@ Public Class frmLogging
     Private Function TestReady() As Boolean
         ' Checks only the boxes of the mode that FormClosing takes: smart logging when its box is
         ' checked, else standard. The minimums of 1 second and 0.1 degree match the form labels.
-        Dim b As Boolean = True
+        Dim IsReady As Boolean = True
 
         If ckbSmartLog.Checked = False Then             'standard, cannot do smart log
             If GeneralCode.IsDouble(txbStandardInterval.Text, 1, Double.MaxValue) = False Then
                 ' Clearing a failed box shows the user which entry to redo.
                 Me.txbStandardInterval.Text = ""
-                b = False
+                IsReady = False
             End If
         Else                                            'can use smart log
             If GeneralCode.IsDouble(txbSmartInterval.Text, 1, Double.MaxValue) = False Then
                 Me.txbSmartInterval.Text = ""
-                b = False
+                IsReady = False
             End If
             If GeneralCode.IsDouble(txbSmartChange.Text, 0.1, Double.MaxValue) = False Then
                 Me.txbSmartChange.Text = ""
-                b = False
+                IsReady = False
             End If
         End If
-        Return b
+        Return IsReady
 
     End Function
     'button causes the form to close, which starts logging

@@ -48,12 +48,12 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub MyTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyTimer.Tick
 
-        ' X1 starts at 8 and is incremented before the check, so the first discovery runs on the
-        ' second tick, when X1 reaches 10.
-        Static X1 As Integer = 8
+        ' ScanCounter starts at 8 and is incremented before the check, so the first discovery runs on
+        ' the second tick, when ScanCounter reaches 10.
+        Static ScanCounter As Integer = 8
 
         MyTimer.Stop()
-        X1 += 1
+        ScanCounter += 1
 
         ' Controllers fill slots from 0 upward with no gaps, so the first empty slot ends the
         ' scan.
@@ -64,20 +64,20 @@ Partial Public Class frmMain
                     ' for the controller.
                     If (Not ControllerArray(x).LockComms) Then
 
-                        Dim MM As DeviceDefinitions.DigitalMeter
+                        Dim MyMeter As DeviceDefinitions.DigitalMeter
                         For Y = 0 To ControllerArray(x).NumberOfMeters - 1
 
-                            MM = ControllerArray(x).MeterArray(Y)
+                            MyMeter = ControllerArray(x).MeterArray(Y)
 
-                            If Not MM.EditingSetpoint Then
+                            If Not MyMeter.EditingSetpoint Then
 
-                                MM.GetTemperature()
-                                MM.Data.PowerPercent = -1
+                                MyMeter.GetTemperature()
+                                MyMeter.Data.PowerPercent = -1
 
                                 ' Ramp steps do not advance while a meter's parameters are being
                                 ' edited.
-                                If MM.Ramp.IsRunning And Not MM.EditingParameters Then
-                                    AdjustSetPoint(MM)
+                                If MyMeter.Ramp.IsRunning And Not MyMeter.EditingParameters Then
+                                    AdjustSetPoint(MyMeter)
                                 End If
 
                             End If
@@ -105,10 +105,10 @@ Partial Public Class frmMain
         ServiceDelegateCollection()
 
         ' Look for a new controller 
-        If X1 >= 10 Then
+        If ScanCounter >= 10 Then
             ' DiscoverUSBDevices returns 8 after adding a controller, so the next scan comes two
             ' ticks later. Every other exit returns 0, so the next scan waits ten ticks.
-            If Not TestMode Then X1 = DiscoverUSBDevices()
+            If Not TestMode Then ScanCounter = DiscoverUSBDevices()
         End If
 
         MyTimer.Start()
@@ -285,9 +285,9 @@ Partial Public Class frmMain
                     ' above.
                     If FTDI.FT_Open(storedIndex, ftHandle) = 0 Then
 
-                        Dim xxx As DeviceDefinitions.Controller = New DeviceDefinitions.Controller(ftHandle, Loc)
+                        Dim MyController As DeviceDefinitions.Controller = New DeviceDefinitions.Controller(ftHandle, Loc)
 
-                        ControllerArray(NextArrayElement) = xxx
+                        ControllerArray(NextArrayElement) = MyController
 
 
                         ControllerArray(NextArrayElement).IsPICDetected = True
@@ -295,12 +295,12 @@ Partial Public Class frmMain
                         ' slots contiguous as every loop ending at the first Nothing requires.
                         NextArrayElement += 1
 
-                        For j = 0 To xxx.NumberOfMeters - 1
+                        For j = 0 To MyController.NumberOfMeters - 1
                             ' Graphing holds 12 meters at most; meters beyond that get no graph
                             ' entry and no checkbox. Each entry uses the checkbox with its own
                             ' index.
                             If GraphInfo.NextOpenElement < 12 Then
-                                GraphInfo.Meters(GraphInfo.NextOpenElement).Meter = xxx.MeterArray(j)
+                                GraphInfo.Meters(GraphInfo.NextOpenElement).Meter = MyController.MeterArray(j)
                                 GraphInfo.Meters(GraphInfo.NextOpenElement).IsGraphing = False
                                 GraphInfo.Meters(GraphInfo.NextOpenElement).IsGraphingPower = False
                                 GraphInfo.Meters(GraphInfo.NextOpenElement).MyColor = GetSeriesColor()
@@ -309,10 +309,10 @@ Partial Public Class frmMain
                                 ' A single-meter controller is labelled by its model name alone;
                                 ' otherwise meters are numbered from 1, so j = 1 gives "ModelName
                                 ' 2".
-                                If xxx.NumberOfMeters = 1 Then
-                                    GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Text = xxx.ModelName
+                                If MyController.NumberOfMeters = 1 Then
+                                    GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Text = MyController.ModelName
                                 Else
-                                    GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Text = xxx.ModelName & " " & (j + 1).ToString
+                                    GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Text = MyController.ModelName & " " & (j + 1).ToString
                                 End If
 
                                 GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.ForeColor = GraphInfo.Meters(GraphInfo.NextOpenElement).MyColor
@@ -351,7 +351,7 @@ Partial Public Class frmMain
     ''' </summary>
     Function GetSeriesColor() As Color
 
-        Dim X As Boolean
+        Dim ColorIsFree As Boolean
         Dim nextAvailableColor As Integer
         Dim y As Integer
 
@@ -360,15 +360,15 @@ Partial Public Class frmMain
         Else
 
             For nextAvailableColor = 0 To 11
-                X = True
+                ColorIsFree = True
 
                 For y = 0 To GraphInfo.NextOpenElement - 1
                     If GraphInfo.LineColors(nextAvailableColor) = GraphInfo.Meters(y).MyColor Then
-                        X = False
+                        ColorIsFree = False
                         Exit For
                     End If
                 Next
-                If X = True Then Exit For
+                If ColorIsFree = True Then Exit For
             Next
 
         End If
@@ -384,15 +384,15 @@ Partial Public Class frmMain
             lblSystemMessage.Visible = False
             Loc = GetNextScreenLocation(0)
 
-            Dim xxx As DeviceDefinitions.Controller
-            xxx = New DeviceDefinitions.Controller(0, Loc)
-            ControllerArray(0) = xxx
+            Dim MyController As DeviceDefinitions.Controller
+            MyController = New DeviceDefinitions.Controller(0, Loc)
+            ControllerArray(0) = MyController
             If GraphInfo.NextOpenElement < 12 Then
-                GraphInfo.Meters(GraphInfo.NextOpenElement).Meter = xxx.MeterArray(0)
+                GraphInfo.Meters(GraphInfo.NextOpenElement).Meter = MyController.MeterArray(0)
                 GraphInfo.Meters(GraphInfo.NextOpenElement).IsGraphing = False
                 GraphInfo.Meters(GraphInfo.NextOpenElement).MyColor = GetSeriesColor()
                 GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox = CheckBoxArray(GraphInfo.NextOpenElement)
-                GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Text = xxx.ModelName
+                GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Text = MyController.ModelName
                 GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.ForeColor = GraphInfo.Meters(GraphInfo.NextOpenElement).MyColor
                 GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Visible = True
                 GraphInfo.Meters(GraphInfo.NextOpenElement).Mybox.Enabled = True

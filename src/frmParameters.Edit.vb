@@ -140,7 +140,7 @@ Partial Friend Class frmparameters
             If Changed(dataSetpointLock) Then .SetSetpointLock(CInt(dataSetpointLock.Text))
             If Changed(dataSetPoint2) Then .SetSetpoint2(CDbl(dataSetPoint2.Text))
             If Changed(dataBand2) Then .SetBand2(CDbl(dataBand2.Text))
-            If Changed(dataCycleTime2) Then .SetCytleTime2(CDbl(dataCycleTime2.Text))
+            If Changed(dataCycleTime2) Then .SetCycleTime2(CDbl(dataCycleTime2.Text))
             If Changed(dataAutoTune) Then .SetTune([Enum].Parse(GetType(TuneSetting), dataAutoTune.Text))
             If Changed(dataRampRate) Then .SetSetpointRampRate(CInt(dataRampRate.Text))
             If Changed(dataRampingState) Then .SetSetpointRampState([Enum].Parse(GetType(RampState), dataRampingState.Text))
