@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Threading
-
 Namespace TordaNo
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -215,7 +212,7 @@ Partial Public Class frmMain
                                 FTDI.FT_Close(ControllerArray(x).MyHandle)
                                 GeneralCode.DelayMS(20)
 
-                                If FTDI.FT_Open(listIndex(x), ftHandle) = 0 Then
+                                If FTDI.FT_Open(listIndex(x), ftHandle) = FTDI.FT_OK Then
                                     ' The controller talks through the newly opened handle.
                                     ControllerArray(x).MyHandle = ftHandle
                                     ControllerArray(x).USB.FT_Handle = ftHandle
@@ -283,7 +280,7 @@ Partial Public Class frmMain
                 If NextArrayElement < 8 Then
                     ' storedIndex is the device-list index of the unknown device found in the scan
                     ' above.
-                    If FTDI.FT_Open(storedIndex, ftHandle) = 0 Then
+                    If FTDI.FT_Open(storedIndex, ftHandle) = FTDI.FT_OK Then
 
                         Dim MyController As DeviceDefinitions.Controller = New DeviceDefinitions.Controller(ftHandle, Loc)
 

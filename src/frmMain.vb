@@ -1,8 +1,4 @@
-Imports System.Threading.Thread
 Imports System.IO
-Imports System.IO.File
-Imports System.Timers
-Imports System.Text 'allows use of StringBuilder
 
 Namespace TordaNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

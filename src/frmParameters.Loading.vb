@@ -1,6 +1,3 @@
-Imports System
-Imports System.Threading
-Imports System.IO
 Namespace TordaNo
 Partial Friend Class frmparameters
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,4 @@
 Imports tordano.DeviceDefinitions
-Imports System.IO.Ports
-Imports System.Threading
-Imports System.ComponentModel
 
 Namespace TordaNo
 Partial Friend Class frmparameters
