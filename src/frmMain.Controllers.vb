@@ -45,8 +45,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub MyTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyTimer.Tick
 
-        ' ScanCounter starts at 8 and is incremented before the check, so the first discovery runs on
-        ' the second tick, when ScanCounter reaches 10.
+        ' ScanCounter starts at 8 and is incremented before the check, so the first discovery runs
+        ' on the second tick, when ScanCounter reaches 10.
         Static ScanCounter As Integer = 8
 
         MyTimer.Stop()
